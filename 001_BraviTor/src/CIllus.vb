@@ -30,6 +30,7 @@ Imports BraviTor.modIllus
             ReportNameDividends
             ReportNameDetail
         ReportNameSummary
+        ReportAWL
     End Enum
 
 
@@ -59,6 +60,7 @@ Imports BraviTor.modIllus
         ''' <summary>
         ''' These number from 1, so RiderTermTo25 = 5.
         ''' </summary>
+        Base = 0
         RiderADB = 1
         RiderWP
         RiderGIPO

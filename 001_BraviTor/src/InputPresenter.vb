@@ -49,6 +49,9 @@ Public Class InputPresenter
 
     Private mdblDivAccumRate As Double
 
+    ' Set while Populate writes the fields, so their change events do not mark the form dirty.
+    Private populating As Boolean
+
     ''' <summary>
     ''' Form_Load connects mobjEvents, so UpdateEdits requests raised through the events object
     ''' run this presenter's validation.
@@ -1503,6 +1506,99 @@ LoopBottom:
         End Set
     End Property
 
+
+    ''' <summary>
+    ''' Shows the current row of tbl01UI: the plan and riders first, because EnableControls and
+    ''' SetForm read them and reset the inputs, then the saved values over those defaults.
+    ''' </summary>
+    Private Sub Populate()
+        If inputTable.Rows.Count = 0 Then Exit Sub
+        Dim row As DataRow = inputTable.Rows(inputCurrentRecord)
+        populating = True
+        Try
+            view.RiderChecked(RiderIndexConstants.indADB) = CBool(GetEnteredValue(row("ADB"), False))
+            view.RiderChecked(RiderIndexConstants.indWP) = CBool(GetEnteredValue(row("Waiver"), False))
+            view.RiderChecked(RiderIndexConstants.indPayor) = CBool(GetEnteredValue(row("PayorBenefit"), False))
+            view.RiderChecked(RiderIndexConstants.indGIPO) = CBool(GetEnteredValue(row("GIPO"), False))
+            view.RiderChecked(RiderIndexConstants.indTermChildren) = CBool(GetEnteredValue(row("TermTo25Rider"), False))
+            MenuOperation(CInt(row("ProductType")), CInt(row("ProductIndex")))
+
+            view.CaseID = CInt(row("CaseID"))
+            view.UserID = CInt(row("UserID"))
+            view.PreparedBy = CStr(row("UserID"))
+            view.Name = GetEnteredValue(row("Name"), "").ToString
+            view.Gender = CInt(GetEnteredValue(row("Gender"), -1))
+            view.Tobacco = CInt(GetEnteredValue(row("Tobacco"), -1))
+            view.StateCode = CInt(GetEnteredValue(row("StateCode"), -1))
+            view.DivOption = CInt(GetEnteredValue(row("DivOption"), -1))
+            view.Assessment = GetEnteredValue(row("Mode"), "").ToString
+            view.UnitsDDL = CInt(GetEnteredValue(row("TermTo25RiderUnits"), -1))
+            view.IssueAge = GetEnteredValue(row("IssueAge"), "").ToString
+            view.AmountOption = CInt(GetEnteredValue(row("AmountDefined"), AmountOptions.None))
+            If genuProductType = CIllus.eProductType.ProductAnnuity Then
+                view.AccumulationRate = GetEnteredValue(row("CurrentRate"), "").ToString
+                view.NonGTDSettleRate = GetEnteredValue(row("CurrentNonGtdSettleRate"), "").ToString
+                view.InitialPremium = CDbl(GetEnteredValue(row("SinglePremium"), 0))
+                view.ModalPremium = CDbl(GetEnteredValue(row("GrossPremium"), 0))
+            ElseIf view.ShowFaceAmount Then
+                view.FaceAmount = CDbl(GetEnteredValue(row("FaceAmount"), 0))
+            ElseIf view.AmountOption = AmountOptions.GrossAmount Then
+                view.Amount = CDbl(GetEnteredValue(row("GrossPremium"), 0))
+            Else
+                view.Amount = CDbl(GetEnteredValue(row("FaceAmount"), 0))
+            End If
+            view.MembershipDues = GetEnteredValue(row("MembershipDues"), "").ToString
+            view.Council = GetEnteredValue(row("Council"), "").ToString
+            view.CouncilLocation = GetEnteredValue(row("CouncilLocation"), "").ToString
+            view.ADBAmount = GetEnteredValue(row("ADBAmount"), "").ToString
+            view.PayorAge = GetEnteredValue(row("PayorAge"), "").ToString
+            If Not IsDBNull(row("IssueDate")) Then view.IssueDate = CDate(row("IssueDate")).ToShortDateString
+            view.Renewal = GetEnteredValue(row("CurrentCreditedRate"), "").ToString
+            view.MaturityAge = GetEnteredValue(row("MaturityAge"), "").ToString
+            view.NumberOfChildern = GetEnteredValue(row("NumChildren"), "").ToString
+
+            UpdateButtons()
+            DirtyState = False
+        Finally
+            populating = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Checks the one chosen plan item, clearing every other plan item, and sets the form up for
+    ''' that plan.
+    ''' </summary>
+    Private Sub MenuOperation(ByVal productType As eProductType, ByVal index As Integer)
+        Dim i As Integer
+        For i = 0 To 5
+            view.TraditionalChecked(i) = False
+        Next
+        For i = 0 To 8
+            view.TermChecked(i) = False
+        Next
+        For i = 0 To 4
+            view.AnnuityChecked(i) = False
+        Next
+
+        Select Case productType
+            Case eProductType.Traditional
+                view.TraditionalChecked(index) = True
+                strPlanText = view.TraditionalText(index)
+            Case eProductType.Term
+                view.TermChecked(index) = True
+                strPlanText = view.TermText(index)
+            Case eProductType.Annuity
+                view.AnnuityChecked(index) = True
+                strPlanText = view.AnnuityText(index)
+        End Select
+
+        genuProductType = productType
+        mintProductIndex = index
+
+        EnableControls()
+        SetForm()
+        DirtyState = True
+    End Sub
 
     Public Sub mnuHelpAbout_Click()
         Try

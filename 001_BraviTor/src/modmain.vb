@@ -22,8 +22,6 @@ Module modmain
     Public Const gcstrDataFolder As String = "Data\"
     Public Const gcstrAppPath As String = "C:\Program Files\ExampleCo\Illustration\"
 
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
-
     Public Declare Function GetDesktopWindow Lib "user32" () As Long
 
     'Indicates if this is a development copy or for production
@@ -36,7 +34,6 @@ Module modmain
     ''' </summary>
     Public gstrVersion(1, 9) As String
 
-    Public genuProductType As eProductType 'Term Insurance or Guarenteed Insurance
 
     Public Const gcstrExportPath As String = "Data\Export\"
 
@@ -85,29 +82,4 @@ Module modmain
 
     End Function
 
-    ''' <summary>
-    ''' Only DBNull.Value is replaced; Nothing passes through unchanged. Parameters are ByVal here,
-    ''' unlike the modIllus version.
-    ''' </summary>
-    Public Function GetEnteredValue(ByVal pfldField As Object, Optional ByVal pvntIfNull As Object = "") As Object
-
-        'Tests whether the value entered in pfldField is Null
-
-        'INPUT PARAMETERS:      pfldField: The field entered (a string: fieldname as field.value if the
-        '                           value was entered in a table by the user, or a moldvariant variable)
-        '                       pvntIfNull: Value that is to be returned if Null (variant)
-
-        'OUTPUT PARAMETERS:     Returns value in pfldField, if entry is not Null, otherwise,
-        '                           returns value in pvntIfNull
-
-        'STIPULATIONS:          None
-
-        If IsDBNull(pfldField) Then
-            'No entry was made for the given value
-            GetEnteredValue = pvntIfNull
-        Else
-            GetEnteredValue = pfldField
-        End If
-
-    End Function
 End Module

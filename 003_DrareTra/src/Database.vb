@@ -15,6 +15,13 @@ Public Class Database
         Main
         Output
         PreviousMain
+        CaseDB = Main
+        Access = Main
+        Client = Main
+        DBUI = Main
+        Aspdb = Output
+        DBRPTLU = Output
+        OldCaseDB = PreviousMain
     End Enum
 
     ''' <summary>

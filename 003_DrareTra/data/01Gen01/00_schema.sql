@@ -1,0 +1,1 @@
+CREATE TABLE tbl00System (ValidDate DATETIME, [Convert] BOOLEAN NOT NULL DEFAULT 0);

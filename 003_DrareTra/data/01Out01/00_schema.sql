@@ -1,0 +1,1 @@
+CREATE TABLE tbl08rptLookup (ReportType INTEGER, PageID INTEGER, VarID INTEGER, Value TEXT, Format TEXT, UCase BOOLEAN, LCase BOOLEAN);
