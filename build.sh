@@ -4,11 +4,12 @@
 # fixed Windows paths the code names (read under MONO_IOMAP=all).
 set -euo pipefail
 cd "$(dirname "$0")"
+dotnet build -nologo -v q 002_BriraVik/src/BriraVik.vbproj
 dotnet build -nologo -v q tests/Tests.vbproj
 
 rm -rf run
 mkdir -p run
-cp -a 001_BraviTor/src/bin/Debug/net48/. run/
+cp -a 002_BriraVik/src/bin/Debug/net48/. run/
 for c in stubs/win32/*.c; do
   [ -e "$c" ] || continue
   gcc -shared -fPIC -O2 -o "run/lib$(basename "${c%.c}").so" "$c"

@@ -1600,6 +1600,113 @@ LoopBottom:
         DirtyState = True
     End Sub
 
+    Public Sub TraditionalProdSelected(ByVal index As Integer)
+        If view.TraditionalChecked(index) Then
+            view.DisplayErrorMessage("You cannot deselect a plan choice." & vbCrLf & "You may simply select another plan.")
+            Exit Sub
+        End If
+        MenuOperation(eProductType.Traditional, index)
+    End Sub
+
+    Public Sub TermProdSelected(ByVal index As Integer)
+        If view.TermChecked(index) Then
+            view.DisplayErrorMessage("You cannot deselect a plan choice." & vbCrLf & "You may simply select another plan.")
+            Exit Sub
+        End If
+        MenuOperation(eProductType.Term, index)
+    End Sub
+
+    ''' <summary>
+    ''' Turns the rider at this RiderIndexConstants position on or off and sets the form up for it.
+    ''' </summary>
+    Public Sub RiderSelected(ByVal index As Integer)
+        view.RiderChecked(index) = Not view.RiderChecked(index)
+        EnableControls()
+        SetForm()
+        DirtyState = True
+    End Sub
+
+    ''' <summary>
+    ''' Saves unsaved edits, then moves by NavigationButtons: 0 first, 1 back, 2 forward, 3 last.
+    ''' </summary>
+    Public Sub Navigate(ByVal direction As Integer)
+        If DirtyState AndAlso Not SaveData() Then Exit Sub
+        Select Case direction
+            Case NavigationButtons.NavMoveFirst
+                inputCurrentRecord = 0
+            Case NavigationButtons.NavMovePrevious
+                inputCurrentRecord -= 1
+            Case NavigationButtons.NavMoveNext
+                inputCurrentRecord += 1
+            Case NavigationButtons.NavMoveLast
+                inputCurrentRecord = inputTable.Rows.Count - 1
+        End Select
+        Populate()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the form as a new case and shows it.
+    ''' </summary>
+    Public Sub AddCase()
+        If SaveData(True) Then
+            inputCurrentRecord = inputTable.Rows.Count - 1
+            Populate()
+        End If
+    End Sub
+
+    Public Sub DeleteCase()
+        If view.GetUserResponse("If you delete this case, you will not be able to retrieve it." & vbCrLf & vbCrLf & "Are you sure that you want to delete this case?") <> MsgBoxResult.Yes Then Exit Sub
+        If inputTable.Rows.Count = 1 Then
+            view.DisplayErrorMessage("You cannot delete the only case.")
+            Exit Sub
+        End If
+        connection.ExecuteSQL("DELETE FROM tbl01UI WHERE CaseID = " & view.CaseID, DBType.Access)
+        inputTable = connection.GetDataTable("SELECT * FROM tbl01UI", DBType.Access)
+        inputCurrentRecord = Math.Min(inputCurrentRecord, inputTable.Rows.Count - 1)
+        Populate()
+    End Sub
+
+    Public Sub CancelEdit()
+        Populate()
+    End Sub
+
+    Public Sub ExitClicked()
+        If DirtyState AndAlso view.GetUserResponse("Do you want to save the changes to this case?") = MsgBoxResult.Yes Then
+            If Not SaveData() Then Exit Sub
+        End If
+        view.ExitApplication()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the case, then runs the illustration for it and tells the user how it went.
+    ''' </summary>
+    Public Sub Process()
+        If Not SaveData() Then Exit Sub
+        Try
+            gerrHandler.Push("InputPresenter.Process")
+            Cursor.Current = Cursors.WaitCursor
+            CClient_definst.TrafficCop(CInt(inputTable.Rows(inputCurrentRecord)("CaseID")))
+            If gblnSuccessRun Then
+                DirtyState = False
+                view.DisplayMessage("The illustration has been processed.")
+            Else
+                view.DisplayErrorMessage("The illustration could not be processed.")
+            End If
+        Catch ex As Exception
+            gerrHandler.HandleError(ex)
+        Finally
+            Cursor.Current = Cursors.Default
+            gerrHandler.Pop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An input was edited by the user (not by Populate).
+    ''' </summary>
+    Public Sub DataChanged()
+        If Not populating Then DirtyState = True
+    End Sub
+
     Public Sub mnuHelpAbout_Click()
         Try
             gerrHandler.Push("InputPresenter.mnuHelpAbout_Click")
@@ -1689,6 +1796,7 @@ LoopBottom:
 
         ' shall we load?
         If gblnLoadForm = False Then
+            view.ExitApplication()
         End If
 
     End Sub

@@ -71,10 +71,10 @@ Partial Public Class UI
             If rbFaceAmount.Checked = True Then
                 Return AmountOptions.FaceAmount
             ElseIf rbGrossPrem.Checked = True Then
-                Return AmountOptions.GrossPremium
+                Return AmountOptions.GrossAmount
             Else
-                ' Neither button checked is reported as Empty.
-                Return AmountOptions.Empty
+                ' Neither button checked is reported as None.
+                Return AmountOptions.None
             End If
         End Get
         Set(ByVal value As BraviTor.AmountOptions)
@@ -83,10 +83,10 @@ Partial Public Class UI
                 Case AmountOptions.FaceAmount
                     rbFaceAmount.Checked = True
                     rbGrossPrem.Checked = False
-                Case AmountOptions.GrossPremium
+                Case AmountOptions.GrossAmount
                     rbFaceAmount.Checked = False
                     rbGrossPrem.Checked = True
-                Case CInt(AmountOptions.Empty)
+                Case AmountOptions.None
                     rbFaceAmount.Checked = False
                     rbGrossPrem.Checked = False
             End Select

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class UI
     Inherits System.Windows.Forms.Form
 
@@ -1361,7 +1362,7 @@ Partial Class UI
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(2)
         Me.MaximizeBox = False
-        Me.Name = "UI"
+        MyBase.Name = "UI"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Annuity"
         Me.gbFaceAmount.ResumeLayout(False)
@@ -1383,4 +1384,55 @@ Partial Class UI
 
     End Sub
 
+    Friend WithEvents FinalExpenseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GradedBenefitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents LifePaidUpAt65ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu As System.Windows.Forms.MenuStrip
+    Friend WithEvents NewHorizonsTermTo651UnitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewHorizonsTermTo652UnitsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewHorizonsTermTo801UnitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PayLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlanMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SinglePremiumWholeLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermTToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermTo7010ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermTo7020ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermTo7030ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TraditionalWholeLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WholeLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ddlAssessment As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlDivOption As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlState As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlTobacco As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlUnits As System.Windows.Forms.ComboBox
+    Friend WithEvents gbFaceAmount As System.Windows.Forms.GroupBox
+    Friend WithEvents gbPremium As System.Windows.Forms.GroupBox
+    Friend WithEvents gbRider As System.Windows.Forms.GroupBox
+    Friend WithEvents lblADB As System.Windows.Forms.Label
+    Friend WithEvents lblAccumulation As System.Windows.Forms.Label
+    Friend WithEvents lblDivOption As System.Windows.Forms.Label
+    Friend WithEvents lblIssueDate As System.Windows.Forms.Label
+    Friend WithEvents lblMaturityAge As System.Windows.Forms.Label
+    Friend WithEvents lblModalPrem As System.Windows.Forms.Label
+    Friend WithEvents lblNumChildren As System.Windows.Forms.Label
+    Friend WithEvents lblPayorAge As System.Windows.Forms.Label
+    Friend WithEvents lblPremium As System.Windows.Forms.Label
+    Friend WithEvents lblSettlement As System.Windows.Forms.Label
+    Friend WithEvents lblState As System.Windows.Forms.Label
+    Friend WithEvents lblTobacco As System.Windows.Forms.Label
+    Friend WithEvents lblUnits As System.Windows.Forms.Label
+    Friend WithEvents txtADB As System.Windows.Forms.TextBox
+    Friend WithEvents txtInitPrem As System.Windows.Forms.TextBox
+    Friend WithEvents txtIssueDate As System.Windows.Forms.TextBox
+    Friend WithEvents txtModalPrem As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumChildren As System.Windows.Forms.TextBox
+    Friend WithEvents txtPayorAge As System.Windows.Forms.TextBox
+    Friend WithEvents txtRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtRenewal As System.Windows.Forms.TextBox
+    Friend WithEvents txtSettlementRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtUnits As System.Windows.Forms.TextBox
 End Class
