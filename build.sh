@@ -6,6 +6,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build -nologo -v q 002_BriraVik/src/BriraVik.vbproj
 dotnet build -nologo -v q tests/Tests.vbproj
+dotnet build -nologo -v q examples/PublicClasses/PublicClasses.vbproj
 
 rm -rf run
 mkdir -p run
@@ -13,6 +14,10 @@ cp -a 002_BriraVik/src/bin/Debug/net48/. run/
 for c in stubs/win32/*.c; do
   [ -e "$c" ] || continue
   gcc -shared -fPIC -O2 -o "run/lib$(basename "${c%.c}").so" "$c"
+  # Mono looks for them beside the assembly that declares them, so the tests and the example
+  # get copies beside their BraviTor.dll.
+  cp "run/lib$(basename "${c%.c}").so" tests/bin/Debug/net48/
+  cp "run/lib$(basename "${c%.c}").so" examples/PublicClasses/bin/Debug/net48/
 done
 
 data="C:/SALT/Illustration/Data"

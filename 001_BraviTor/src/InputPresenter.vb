@@ -1919,6 +1919,12 @@ LoopBottom:
             strptr2 = pintReport
         End If
 
+        ' The pages show the case's computed values, so the case is computed first.
+        If Not CClient_definst.TrafficCop(plngID) Then
+            view.DisplayErrorMessage("The illustration could not be processed.")
+            Exit Sub
+        End If
+
         ' Populate global variables and then set the output parameters.
         If Not MapVariablesOutput(plngID) Then Exit Sub
 

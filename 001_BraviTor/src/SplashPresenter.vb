@@ -91,7 +91,7 @@ Public Class SplashPresenter
     ''' </summary>
     Private Sub CheckPreviousVersion()
         Dim dbLayer As New Database
-        If File.Exists("C:\Program Files\Fabrikam\Illustration\Data\01Gen01.mdb") Then
+        If File.Exists("C:\Program Files\SALT\Illustration\Data\01Gen01.mdb") Then
             Dim userIDs As Dictionary(Of String, String) = GetPreviousUserInfo()
             GetPreviousInput(userIDs)
         End If

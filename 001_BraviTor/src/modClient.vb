@@ -422,6 +422,7 @@ Module modClient
         Dim lstrGenderKey As String
 
         Dim sngReduction As Single
+        Dim sngRiderReduction As Single
 
         Dim strSQL As String
 
@@ -946,7 +947,7 @@ Module modClient
                     End If
 
                     If gintTermTo25Units <> 0 Then
-                        gasngTermTo25TotalPrem(lintPremPeriod) = RoundFn(PremiumBanding(-5, gintSubCode, masngTermTo25Prem(lintPremPeriod), True, gintTermTo25Units, msngModeFactor, 0, sngReduction), 2)
+                        gasngTermTo25TotalPrem(lintPremPeriod) = RoundFn(PremiumBanding(-5, gintSubCode, masngTermTo25Prem(lintPremPeriod), True, gintTermTo25Units, msngModeFactor, 0, sngRiderReduction), 2)
                     End If
 
 

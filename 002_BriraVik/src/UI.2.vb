@@ -174,7 +174,7 @@ Partial Public Class UI
         Set(ByVal value As String)
             ' LoadAssessment must have bound a non-empty list first, because ValueMember is only
             ' set there.
-            ddlAssessment.SelectedValue = value
+            SelectValue(ddlAssessment, value)
         End Set
     End Property
     Public Property Renewl As Boolean Implements BraviTor.IInput.Renewl
@@ -238,7 +238,8 @@ Partial Public Class UI
     End Sub
     Public Property DivOption() As Integer Implements BraviTor.IInput.DivOption
         Get
-            ' SelectedValue is Nothing before the list is bound, and CInt then gives 0.
+            ' With nothing selected this is -1, which the presenter reads as no choice.
+            If ddlDivOption.SelectedIndex = -1 Then Return -1
             Return CInt(ddlDivOption.SelectedValue)
         End Get
         Set(ByVal value As Integer)
@@ -292,8 +293,9 @@ Partial Public Class UI
     End Property
     Public Property FaceAmount() As Double Implements BraviTor.IInput.FaceAmount
         Get
-            ' With no selection SelectedItem is Nothing and CDbl returns 0. An item whose text is
-            ' not numeric throws InvalidCastException.
+            ' With no selection this is -1, which the presenter reads as no face amount. An item
+            ' whose text is not numeric throws InvalidCastException.
+            If ddlFaceAmount.SelectedIndex = -1 Then Return -1
             Return CDbl(ddlFaceAmount.SelectedItem)
         End Get
         Set(ByVal value As Double)
@@ -443,6 +445,11 @@ Partial Public Class UI
         ddlDivOption.ValueMember = "ID"
     End Sub
     Public Overloads Sub LoadFaceAmount(ByVal rows() As DataRow) Implements BraviTor.IInput.LoadFaceAmount
+        ' The list holds the plan's face amounts as plain numbers, which FaceAmount reads back.
+        ddlFaceAmount.Items.Clear()
+        For Each row As DataRow In rows
+            ddlFaceAmount.Items.Add(CStr(row("FaceAmount")))
+        Next
 
     End Sub
     Public Overloads Sub LoadGender(ByVal rows() As DataRow) Implements BraviTor.IInput.LoadGender
@@ -678,7 +685,7 @@ Partial Public Class UI
         End Get
         Set(ByVal value As String)
             ' LoadPreparedBy must have run first, because ValueMember is only set there.
-            ddlPreparedBy.SelectedValue = value
+            SelectValue(ddlPreparedBy, value)
         End Set
     End Property
     Public Property PreviewAllPagesChecked() As Boolean Implements BraviTor.IInput.PreviewAllPagesChecked

@@ -75,6 +75,8 @@ Partial Public Class UI
     End Sub
 
     Private presenter As InputPresenter
+    Private reportForm As Report
+    Private reportPresenter As ReportPresenter
     Private _CaseID As Integer
     Private _UserID As Integer
     ' The three amount groups share one place on the form; these remember which one is shown,
@@ -393,11 +395,41 @@ Partial Public Class UI
             f.ShowDialog(Me)
         End Using
     End Sub
+    ''' <summary>
+    ''' The first page starts a new report window; later pages are added to it.
+    ''' </summary>
     Public Sub LoadReport(ByVal reportID As Integer, ByVal isFirst As Boolean) Implements BraviTor.IInput.LoadReport
+        If isFirst Then
+            reportForm = New Report
+            reportForm.ReportID = reportID
+            reportPresenter = New ReportPresenter(reportForm)
+            reportPresenter.Initialize()
+        ElseIf reportPresenter IsNot Nothing Then
+            reportPresenter.AddReport(reportID)
+        End If
     End Sub
+    ''' <summary>
+    ''' Shows the loaded pages in their window, or prints them, which closes the window.
+    ''' </summary>
     Public Sub ShowReport(ByVal isPrint As Boolean) Implements BraviTor.IInput.ShowReport
+        If reportPresenter Is Nothing Then Exit Sub
+        reportPresenter.ShowReport()
+        If Not isPrint Then reportForm.Show(Me)
+        Cursor.Current = Cursors.Default
+        reportPresenter = Nothing
     End Sub
 
+
+    ''' <summary>
+    ''' Selects the item of a bound list whose value reads as this text, as setting SelectedValue
+    ''' does on Windows; Mono's SelectedValue matches only a value of the column's own type.
+    ''' </summary>
+    Private Shared Sub SelectValue(ByVal list As ComboBox, ByVal value As String)
+        list.SelectedIndex = -1
+        For i As Integer = 0 To list.Items.Count - 1
+            If DirectCast(list.Items(i), DataRowView)(list.ValueMember).ToString = value Then list.SelectedIndex = i
+        Next
+    End Sub
 
 #Region "Event handlers"
     ' Each handler hands the event to the presenter; items of one drop-down pass their position.
