@@ -998,7 +998,7 @@ Partial Class UI
         Me.btnLast.Location = New System.Drawing.Point(115, 17)
         Me.btnLast.Margin = New System.Windows.Forms.Padding(2)
         Me.btnLast.Name = "btnLast"
-        Me.btnLast.Size = New System.Drawing.Size(56, 19)
+        Me.btnLast.Size = New System.Drawing.Size(56, 23)
         Me.btnLast.TabIndex = 3
         Me.btnLast.Text = "Last"
         Me.btnLast.UseVisualStyleBackColor = True
@@ -1008,7 +1008,7 @@ Partial Class UI
         Me.btnNext.Location = New System.Drawing.Point(115, 41)
         Me.btnNext.Margin = New System.Windows.Forms.Padding(2)
         Me.btnNext.Name = "btnNext"
-        Me.btnNext.Size = New System.Drawing.Size(56, 19)
+        Me.btnNext.Size = New System.Drawing.Size(56, 23)
         Me.btnNext.TabIndex = 2
         Me.btnNext.Text = "Next"
         Me.btnNext.UseVisualStyleBackColor = True
@@ -1018,7 +1018,7 @@ Partial Class UI
         Me.btnPrevious.Location = New System.Drawing.Point(26, 41)
         Me.btnPrevious.Margin = New System.Windows.Forms.Padding(2)
         Me.btnPrevious.Name = "btnPrevious"
-        Me.btnPrevious.Size = New System.Drawing.Size(56, 19)
+        Me.btnPrevious.Size = New System.Drawing.Size(56, 23)
         Me.btnPrevious.TabIndex = 1
         Me.btnPrevious.Text = "Previous"
         Me.btnPrevious.UseVisualStyleBackColor = True
@@ -1028,7 +1028,7 @@ Partial Class UI
         Me.btnFirst.Location = New System.Drawing.Point(26, 17)
         Me.btnFirst.Margin = New System.Windows.Forms.Padding(2)
         Me.btnFirst.Name = "btnFirst"
-        Me.btnFirst.Size = New System.Drawing.Size(56, 19)
+        Me.btnFirst.Size = New System.Drawing.Size(56, 23)
         Me.btnFirst.TabIndex = 0
         Me.btnFirst.Text = "First"
         Me.btnFirst.UseVisualStyleBackColor = True
@@ -1104,7 +1104,7 @@ Partial Class UI
         Me.btnCancel.Location = New System.Drawing.Point(308, 13)
         Me.btnCancel.Margin = New System.Windows.Forms.Padding(2)
         Me.btnCancel.Name = "btnCancel"
-        Me.btnCancel.Size = New System.Drawing.Size(56, 19)
+        Me.btnCancel.Size = New System.Drawing.Size(56, 23)
         Me.btnCancel.TabIndex = 4
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
@@ -1114,7 +1114,7 @@ Partial Class UI
         Me.btnExit.Location = New System.Drawing.Point(400, 13)
         Me.btnExit.Margin = New System.Windows.Forms.Padding(2)
         Me.btnExit.Name = "btnExit"
-        Me.btnExit.Size = New System.Drawing.Size(56, 19)
+        Me.btnExit.Size = New System.Drawing.Size(56, 23)
         Me.btnExit.TabIndex = 5
         Me.btnExit.Text = "Exit"
         Me.btnExit.UseVisualStyleBackColor = True
@@ -1139,7 +1139,7 @@ Partial Class UI
         Me.btnDelete.Location = New System.Drawing.Point(217, 13)
         Me.btnDelete.Margin = New System.Windows.Forms.Padding(2)
         Me.btnDelete.Name = "btnDelete"
-        Me.btnDelete.Size = New System.Drawing.Size(56, 19)
+        Me.btnDelete.Size = New System.Drawing.Size(56, 23)
         Me.btnDelete.TabIndex = 3
         Me.btnDelete.Text = "Delete"
         Me.btnDelete.UseVisualStyleBackColor = True
@@ -1149,7 +1149,7 @@ Partial Class UI
         Me.btnAdd.Location = New System.Drawing.Point(125, 13)
         Me.btnAdd.Margin = New System.Windows.Forms.Padding(2)
         Me.btnAdd.Name = "btnAdd"
-        Me.btnAdd.Size = New System.Drawing.Size(56, 19)
+        Me.btnAdd.Size = New System.Drawing.Size(56, 23)
         Me.btnAdd.TabIndex = 2
         Me.btnAdd.Text = "Add"
         Me.btnAdd.UseVisualStyleBackColor = True
@@ -1159,7 +1159,7 @@ Partial Class UI
         Me.btnProcess.Location = New System.Drawing.Point(34, 13)
         Me.btnProcess.Margin = New System.Windows.Forms.Padding(2)
         Me.btnProcess.Name = "btnProcess"
-        Me.btnProcess.Size = New System.Drawing.Size(56, 19)
+        Me.btnProcess.Size = New System.Drawing.Size(56, 23)
         Me.btnProcess.TabIndex = 1
         Me.btnProcess.Text = "Process"
         Me.btnProcess.UseVisualStyleBackColor = True
