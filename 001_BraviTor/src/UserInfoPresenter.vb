@@ -262,7 +262,8 @@ ErrHand:
             dbLayer.ExecuteSQL(strSQL, DrareTra.Database.DBType.CaseDB)
 
             dtUser = dbLayer.GetDataTable("SELECT * FROM tbl01User ORDER BY UserName ASC", DrareTra.Database.DBType.CaseDB)
-            recordIndex = dtUser.Rows.Count - 1
+            ' The blank name sorts first, so the new row is found by its UserID, the highest.
+            recordIndex = dtUser.Rows.IndexOf(dtUser.Select("", "UserID DESC")(0))
             view.MasterPresenter.LoadComboBoxes(True)
             Populate()
         End If

@@ -424,7 +424,7 @@ Partial Public Class UI
     ''' Selects the item of a bound list whose value reads as this text, as setting SelectedValue
     ''' does on Windows; Mono's SelectedValue matches only a value of the column's own type.
     ''' </summary>
-    Private Shared Sub SelectValue(ByVal list As ComboBox, ByVal value As String)
+    Friend Shared Sub SelectValue(ByVal list As ComboBox, ByVal value As String)
         list.SelectedIndex = -1
         For i As Integer = 0 To list.Items.Count - 1
             If DirectCast(list.Items(i), DataRowView)(list.ValueMember).ToString = value Then list.SelectedIndex = i

@@ -233,7 +233,7 @@ Public Class UserInfo
         End Get
         Set(ByVal value As String)
             ' The value must match an "ID" in the bound table to pick a row.
-            ddlState.SelectedValue = value
+            UI.SelectValue(ddlState, value)
         End Set
     End Property
 

@@ -30,8 +30,8 @@ INSERT INTO tbl06Combo ([Index], ID, [Desc])
 INSERT INTO tbl02System (DivAccumRate, PercentOfDiv, FirstYearDividend) VALUES (0.045, 1.0, 1);
 
 INSERT INTO tbl01User (UserID, UserName, Address1, Address2, City, State, Zip, Telephone) VALUES
-  (1, 'Pat Agent', '100 Main Street', 'Suite 200', 'Tampa', 10, '33601', '8135550100'),
-  (2, 'Lee Planner', '200 Oak Avenue', ' ', 'Austin', 44, '78701', '5125550100');
+  (1, 'Pat Agent', '100 Main Street', 'Suite 200', 'Tampa', 10, '33601', '813-555-0100'),
+  (2, 'Lee Planner', '200 Oak Avenue', ' ', 'Austin', 44, '78701', '512-555-0100');
 
 -- One case per product type: Whole Life (ProdID 1), Term to 70-10 (ProdID 9) and FPDA - 2%
 -- (annuity menu index 4, ProdID 30; SaveData stores SubCode 1 for that index).
