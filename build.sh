@@ -12,7 +12,6 @@ rm -rf run
 mkdir -p run
 cp -a 002_BriraVik/src/bin/Debug/net48/. run/
 for c in stubs/win32/*.c; do
-  [ -e "$c" ] || continue
   gcc -shared -fPIC -O2 -o "run/lib$(basename "${c%.c}").so" "$c"
   # Mono looks for them beside the assembly that declares them, so the tests and the example
   # get copies beside their BraviTor.dll.
@@ -25,7 +24,7 @@ mkdir -p "run/$data" "run/C:/Program Files/SALT/Illustration/Data" "run/C:/Fabri
 for db in 01Gen01 01Out01; do
   cat 003_DrareTra/data/$db/*.sql | sqlite3 "run/$data/$db.mdb"
 done
-cp 001_BraviTor/data/Reports.xml "run/C:/Fabrikam/Illustration/Data/" 2>/dev/null || true
+cp 001_BraviTor/data/Reports.xml "run/C:/Fabrikam/Illustration/Data/"
 # File.Exists does not follow MONO_IOMAP: a link under the literal Windows name lets it see
 # the file at the mapped place.
 for f in "$data/ErrorLog.txt" "C:/Program Files/SALT/Illustration/Data/01Gen01.mdb"; do

@@ -198,7 +198,8 @@ Module modIllus
         '	Outputs	:	On file error - Message returned
 
         Dim strOper As String
-        Dim strTemp2 As String
+        ' No parameters: an empty string, since Mono cannot pass Nothing as a Declare string.
+        Dim strTemp2 As String = ""
         Dim lngTemp As Integer
 
         strOper = "Open"
