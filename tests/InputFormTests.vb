@@ -35,6 +35,11 @@ Public Class InputFormTests
     Public Sub ChoosingAPlanAndARiderSetsTheTitleAndInputs()
         Using screen As New InputScreen()
             Dim view As BraviTor.IInput = screen.Form
+            ' From the premium-given annuity case, a plan sold by face amount list takes a face amount.
+            screen.Click("TermTo25ToolStripMenuItem3")
+            Assert.True(view.ShowFaceAmount)
+            Assert.Equal(BraviTor.AmountOptions.FaceAmount, view.AmountOption)
+
             screen.Click("TermTo7010ToolStripMenuItem")
             Assert.True(view.TermChecked(0))
             Assert.StartsWith("Term to 70-10", view.FormTitle)

@@ -430,7 +430,7 @@ Public Class InputPresenter
                     If gblnResetFace Then
                         amt = CLng(gdblAmountSolved)
                     Else
-                        amt = CLng(view.Amount)
+                        amt = CLng(If(view.ShowFaceAmount, view.FaceAmount, view.Amount))
                     End If
 
                     ' Make sure that the ADB and GIPO face amounts are menats.
@@ -908,6 +908,8 @@ LoopBottom:
             view.ShowAmount = False
             view.ShowFaceAmount = True
             view.ShowPremium = False
+            ' The amount chosen from the face amount list is a face amount.
+            view.AmountOption = AmountOptions.FaceAmount
 
             ' Make sure to keep the values that were populated in when the form was populated.
             If view.ShowAmount Then

@@ -1,19 +1,22 @@
 -- Main database (C:\SALT\Illustration\Data\01Gen01.mdb): system, lookup, case, user and edit tables.
 -- Types as the code reads them: INT reads as Integer, DOUBLE as Double, BOOLEAN as Boolean (Yes/No,
 -- True = -1), DATETIME as Date (stored as ISO text). Autonumber keys are INTEGER PRIMARY KEY.
+-- Case number columns that a save leaves out default to 0, as Access number columns do.
 CREATE TABLE tbl00System (ValidDate DATETIME, [Convert] BOOLEAN NOT NULL DEFAULT 0);
 CREATE TABLE tbl00Lookup ([Index] INT, ID INT, SN TEXT, LN TEXT);
 CREATE TABLE tbl00VersionDoc (Version TEXT COLLATE NOCASE, EffectiveDate DATETIME);
 CREATE TABLE tbl01User (UserID INTEGER PRIMARY KEY AUTOINCREMENT, UserName TEXT COLLATE NOCASE,
   Address1 TEXT, Address2 TEXT, City TEXT, State INT, Zip TEXT, Telephone TEXT);
-CREATE TABLE tbl01UI (CaseID INTEGER PRIMARY KEY AUTOINCREMENT, UserID INT, Name TEXT, ProdID INT,
+CREATE TABLE tbl01UI (CaseID INTEGER PRIMARY KEY AUTOINCREMENT, UserID INT, Name TEXT,
+  ProdID INT DEFAULT 0,
   ProductType INT, ProductIndex INT, SubCode INT DEFAULT 0, StateCode INT, Underwriting BOOLEAN,
   UnderwritingADB BOOLEAN, UnderwritingWaiver BOOLEAN, UnderwritingPayor BOOLEAN, IssueAge INT,
-  Gender INT, Tobacco INT, AmountDefined INT, FaceAmount DOUBLE, GrossPremium DOUBLE,
-  SinglePremium DOUBLE, DivOption INT, CurrentRate DOUBLE, MembershipDues DOUBLE, YearsInforce INT,
+  Gender INT, Tobacco INT, AmountDefined INT, FaceAmount DOUBLE DEFAULT 0, GrossPremium DOUBLE,
+  SinglePremium DOUBLE DEFAULT 0, DivOption INT, CurrentRate DOUBLE DEFAULT 0, MembershipDues DOUBLE,
+  YearsInforce INT DEFAULT 0,
   Mode INT, Council TEXT, CouncilLocation TEXT, ADB BOOLEAN, ADBAmount INT, Waiver BOOLEAN,
   PayorBenefit BOOLEAN, PayorAge INT, GIPO BOOLEAN, CurrentCreditedRate DOUBLE,
-  CurrentNonGtdSettleRate DOUBLE, MaturityAge INT, IssueDate DATETIME, NumChildren INT,
+  CurrentNonGtdSettleRate DOUBLE DEFAULT 0, MaturityAge INT, IssueDate DATETIME, NumChildren INT,
   TermTo25Rider BOOLEAN, TermTo25RiderUnits INT);
 CREATE TABLE tbl02System (DivAccumRate DOUBLE, PercentOfDiv DOUBLE, FirstYearDividend INT);
 CREATE TABLE tbl06Combo ([Index] INT, ID INT, [Desc] TEXT);
