@@ -424,7 +424,7 @@ Partial Class UserInfo
         '
         'UserInfo
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(560, 401)
         Me.Controls.Add(Me.gpUserInfo)
