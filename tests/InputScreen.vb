@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Opens the input form the way the program does, behind the expiry check: the test's own data
 ''' copy gets a valid date far ahead, the splash runs the start-up checks, then the form loads.

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Closes the message boxes that the code under test shows itself, and records their text, so a
 ''' test that goes through MsgBox does not wait for a click. A Windows Forms timer ticks inside

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' A case entered on the input form, added, and run with Process, as a user does: the save
 ''' writes tbl01UI, the run computes the case from it, and the report shows the saved case.

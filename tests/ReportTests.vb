@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Preview and print from the input form's menus: the case is computed, the page tables merged,
 ''' and the report window shows (or the printer stand-in prints) one page a page report.
