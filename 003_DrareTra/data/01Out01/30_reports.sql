@@ -25,28 +25,8 @@ INSERT INTO tbl08Page00Cover (TypeID, var01, var02, var03, var04, var05, var06, 
   '',
   'Form ¥110¥');
 INSERT INTO tbl08Page00Cover (TypeID) VALUES (1);
-CREATE TABLE tbl08Page00Annuity (TypeID INTEGER, var01 TEXT, var02 TEXT, var03 TEXT, var04 TEXT, var05 TEXT, var06 TEXT, var07 TEXT, var08 TEXT, var09 TEXT, var10 TEXT, var11 TEXT, var12 TEXT, var13 TEXT, var14 TEXT, var15 TEXT, var16 TEXT, var17 TEXT, var18 TEXT, var19 TEXT);
-INSERT INTO tbl08Page00Annuity (TypeID, var01, var02, var03, var04, var05, var06, var07, var08, var09, var10, var11, var12, var13, var14, var15, var16, var17, var18, var19) VALUES (2,
-  'ANNUITY ILLUSTRATION',
-  '¥100¥',
-  '',
-  'Prepared for:   ¥102¥',
-  'Date prepared:  ¥101¥',
-  '',
-  'Prepared by:    ¥103¥',
-  '                ¥104¥',
-  '                ¥105¥',
-  '                ¥106¥',
-  '                ¥107¥',
-  '',
-  'Council:        ¥108¥',
-  'Located at:     ¥109¥',
-  '',
-  'This is an illustration, not a contract. The pages that follow explain the guaranteed and',
-  'non-guaranteed values shown.',
-  '',
-  'Form ¥110¥');
-INSERT INTO tbl08Page00Annuity (TypeID) VALUES (1);
+CREATE TABLE tbl08Page00Annuity AS SELECT * FROM tbl08Page00Cover;
+UPDATE tbl08Page00Annuity SET var01 = 'ANNUITY ILLUSTRATION' WHERE TypeID = 2;
 CREATE TABLE tbl08Page00CoverGB AS SELECT * FROM tbl08Page00Cover;
 CREATE TABLE tbl08Page00CoverFS (TypeID INTEGER, var01 TEXT, var02 TEXT, var03 TEXT, var04 TEXT, var05 TEXT, var06 TEXT, var07 TEXT, var08 TEXT, var09 TEXT, var10 TEXT, var11 TEXT, var12 TEXT, var13 TEXT, var14 TEXT, var15 TEXT, var16 TEXT, var17 TEXT, var18 TEXT);
 INSERT INTO tbl08Page00CoverFS (TypeID, var01, var02, var03, var04, var05, var06, var07, var08, var09, var10, var11, var12, var13, var14, var15, var16, var17, var18) VALUES (2,
