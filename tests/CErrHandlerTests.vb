@@ -18,4 +18,17 @@ Public Class CErrHandlerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnErrorDuringProcessIsNamedAfterProcess()
+        Using screen As New InputScreen(), boxes As New ModalBoxes()
+            ' The form opens on the annuity case; its output table is missing.
+            screen.Db.ExecuteSQL("DROP TABLE tbl08DetailAnnuity", DrareTra.Database.DBType.Output)
+            screen.Click("btnProcess")
+
+            Assert.Contains("procedure: " & vbCrLf & "InputPresenter.Process" & vbCrLf, boxes.AllText)
+            Dim log = File.ReadAllText(Path.Combine(screen.Data.Folder, "C:/SALT/Illustration/Data/ErrorLog.txt"))
+            Assert.Contains("Happened in: InputPresenter.Process", log)
+        End Using
+    End Sub
+
 End Class

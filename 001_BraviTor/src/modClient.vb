@@ -1002,6 +1002,8 @@ Not_Next_Row:
 
             gerrHandler.HandleError(ex)
 
+        Finally
+            gerrHandler.Pop()
         End Try
 
     End Function
@@ -1137,6 +1139,8 @@ Not_Next_Row:
         UpgradeSupport.CIllus_definst.gintRptCnt = 0
         gblnSuccessRun = False
         glngCaseID = 0
+
+        UpgradeSupport.CIllus_definst.gerrHandler.Pop()
 
     End Sub
     Public Function PremiumBanding(ByVal pintProdId As Integer, ByVal pintSubCode As Integer, ByVal psngPremPerThou As Single, ByVal pblnFace As Boolean, ByVal pdblTotalInput As Double, ByVal psngModeFactor As Single, ByRef psngPolFee As Single, ByRef psngAmountReduced As Single) As Double
