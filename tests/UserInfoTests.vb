@@ -67,6 +67,26 @@ Public Class UserInfoTests
         End Using
     End Sub
 
+    ''' <summary>Add inserts the user with State 1, which the state list does not hold.</summary>
+    <Fact>
+    Public Sub AnAddedUserHasNoStateUntilOneIsChosen()
+        Using screen As New InputScreen(), boxes As New ModalBoxes()
+            OpenUserInfo(screen, Sub(f)
+                                     Click(f, "btnAdd")
+                                     Assert.Equal(-1, DirectCast(Text(f, "ddlState"), ComboBox).SelectedIndex)
+                                     Text(f, "txtName").Text = "Kim Broker"
+                                     Text(f, "txtAddress1").Text = "1 Elm Street"
+                                     Text(f, "txtCity").Text = "Albany"
+                                     Text(f, "txtZip").Text = "12201"
+                                     Text(f, "txtPhone").Text = "518-555-0100"
+                                     Click(f, "btnUpdate")
+                                 End Sub)
+
+            Assert.EndsWith("Please select a state from the list", boxes.AllText)
+            Assert.Equal(0, Users(screen).Select("UserName = 'Kim Broker'").Length)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheOnlyUserCannotBeDeleted()
         Using screen As New InputScreen(), boxes As New ModalBoxes()

@@ -422,9 +422,12 @@ Partial Public Class UI
 
     ''' <summary>
     ''' Selects the item of a bound list whose value reads as this text, as setting SelectedValue
-    ''' does on Windows; Mono's SelectedValue matches only a value of the column's own type.
+    ''' does on Windows; Mono's SelectedValue matches only a value of the column's own type. A value
+    ''' not in the list leaves no item selected. Under Mono the first -1 on a bound list that is past
+    ''' its first item moves it back to that item; the second clears it.
     ''' </summary>
     Friend Shared Sub SelectValue(ByVal list As ComboBox, ByVal value As String)
+        list.SelectedIndex = -1
         list.SelectedIndex = -1
         For i As Integer = 0 To list.Items.Count - 1
             If DirectCast(list.Items(i), DataRowView)(list.ValueMember).ToString = value Then list.SelectedIndex = i
