@@ -24,12 +24,8 @@ Public Class UserInfoTests
             boxes.Answer = DialogResult.Yes
             OpenUserInfo(screen, Sub(f)
                                      Click(f, "btnAdd")
-                                     Text(f, "txtName").Text = "Kim Broker"
-                                     Text(f, "txtAddress1").Text = "1 Elm Street"
-                                     Text(f, "txtCity").Text = "Albany"
+                                     FillInNewUser(f)
                                      DirectCast(Text(f, "ddlState"), ComboBox).Text = "NY"
-                                     Text(f, "txtZip").Text = "12201"
-                                     Text(f, "txtPhone").Text = "518-555-0100"
                                      Click(f, "btnUpdate")
                                      listed.Add(preparedBy.Items.Count)
                                      listed.Add(Users(screen).Select("UserName = 'Kim Broker' AND State = 33").Length)
@@ -74,11 +70,7 @@ Public Class UserInfoTests
             OpenUserInfo(screen, Sub(f)
                                      Click(f, "btnAdd")
                                      Assert.Equal(-1, DirectCast(Text(f, "ddlState"), ComboBox).SelectedIndex)
-                                     Text(f, "txtName").Text = "Kim Broker"
-                                     Text(f, "txtAddress1").Text = "1 Elm Street"
-                                     Text(f, "txtCity").Text = "Albany"
-                                     Text(f, "txtZip").Text = "12201"
-                                     Text(f, "txtPhone").Text = "518-555-0100"
+                                     FillInNewUser(f)
                                      Click(f, "btnUpdate")
                                  End Sub)
 
@@ -121,6 +113,15 @@ Public Class UserInfoTests
         screen.Click("UserInformationMenu")
         timer.Dispose()
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Fills in every field of an added user but the state.</summary>
+    Private Shared Sub FillInNewUser(f As Form)
+        Text(f, "txtName").Text = "Kim Broker"
+        Text(f, "txtAddress1").Text = "1 Elm Street"
+        Text(f, "txtCity").Text = "Albany"
+        Text(f, "txtZip").Text = "12201"
+        Text(f, "txtPhone").Text = "518-555-0100"
     End Sub
 
     Private Shared Function Text(f As Form, name As String) As Control
