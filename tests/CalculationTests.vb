@@ -5,17 +5,13 @@
 ''' </summary>
 Public Class CalculationTests
 
-    Private Shared Function Output(sql As String) As DataTable
-        Return New DrareTra.Database().GetDataTable(sql, DrareTra.Database.DBType.Output)
-    End Function
-
     <Fact>
     Public Sub WholeLifeCaseWritesPremiumsCashValuesAndDividends()
         Using data As New TestData(), boxes As New ModalBoxes()
             ' Case 1: Whole Life, male 45, NonTobacco, 10,000 face, annual, cash dividends.
             Assert.True(New BraviTor.CClient().TrafficCop(1))
 
-            Dim years As DataTable = Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur")
+            Dim years As DataTable = TestData.Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur")
             ' Years 1-10, every fifth year, and the last (age 100).
             Assert.Equal(Enumerable.Range(1, 10).Concat({15, 20, 25, 30, 35, 40, 45, 50, 55}), years.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Dur"))))
             Dim year1 As DataRow = years.Rows(0)
@@ -29,9 +25,9 @@ Public Class CalculationTests
             Assert.Equal("23", year1("NonGtdCashDiv"))
             Assert.Equal("N/A", year1("NonGtdDivAccum"))
             ' Padded with spacer rows to the 33 lines of the page.
-            Assert.Equal(33, Output("SELECT * FROM tbl08Detail").Rows.Count)
+            Assert.Equal(33, TestData.Output("SELECT * FROM tbl08Detail").Rows.Count)
 
-            Dim cashValue As DataRow = Output("SELECT * FROM tbl08SummaryTrad WHERE ValueType = 'G' AND ValueID = 1").Rows(0)
+            Dim cashValue As DataRow = TestData.Output("SELECT * FROM tbl08SummaryTrad WHERE ValueType = 'G' AND ValueID = 1").Rows(0)
             Assert.Equal("1,818", cashValue("Year_10"))
             Assert.Equal("3,636", cashValue("Year_20"))
             Assert.Empty(boxes.Texts)
@@ -44,7 +40,7 @@ Public Class CalculationTests
             ' Case 2: Term to 70-10, male 45, NonTobacco, 100,000 face: runs to age 70.
             Assert.True(New BraviTor.CClient().TrafficCop(2))
 
-            Dim years As DataTable = Output("SELECT * FROM tbl08DetailTerm WHERE TypeID IS NULL ORDER BY Dur")
+            Dim years As DataTable = TestData.Output("SELECT * FROM tbl08DetailTerm WHERE TypeID IS NULL ORDER BY Dur")
             Assert.Equal(25, CInt(years.Rows(years.Rows.Count - 1)("Dur")))
             ' Level 4.55 per 1000 less the 0.30 reduction for 100,000 and over.
             Assert.Equal("425.00", years.Rows(0)("GtdOutlay"))
@@ -55,11 +51,11 @@ Public Class CalculationTests
             Assert.Equal("100,000", years.Rows(10)("GtdDB"))
             Assert.Equal("N/A", years.Rows(0)("GtdADBOutlay"))
 
-            Dim premium As DataRow = Output("SELECT * FROM tbl08SummaryTerm WHERE GtdValueID = 1").Rows(0)
+            Dim premium As DataRow = TestData.Output("SELECT * FROM tbl08SummaryTerm WHERE GtdValueID = 1").Rows(0)
             Assert.Equal("425", premium("Year_5"))
             ' Year 20 is also age 65: attained age 64, 17.38 less 0.30.
             Assert.Equal("1,708", premium("Year_65"))
-            Assert.Equal("N/A", Output("SELECT * FROM tbl08SummaryTerm WHERE GtdValueID = 2").Rows(0)("Year_5"))
+            Assert.Equal("N/A", TestData.Output("SELECT * FROM tbl08SummaryTerm WHERE GtdValueID = 2").Rows(0)("Year_5"))
             Assert.Empty(boxes.Texts)
         End Using
     End Sub
@@ -71,7 +67,7 @@ Public Class CalculationTests
             ' credited 2%, guaranteed 1%.
             Assert.True(New BraviTor.CClient().TrafficCop(3))
 
-            Dim years As DataTable = Output("SELECT * FROM tbl08DetailAnnuity WHERE TypeID IS NULL ORDER BY Dur")
+            Dim years As DataTable = TestData.Output("SELECT * FROM tbl08DetailAnnuity WHERE TypeID IS NULL ORDER BY Dur")
             Assert.Equal(10, years.Rows.Count)
             Assert.Equal("10,200.00", years.Rows(0)("NonGtdAccountValue"))
             Assert.Equal("10,100.00", years.Rows(0)("GtdAccountValue"))
@@ -95,7 +91,7 @@ Public Class CalculationTests
             Assert.True(New BraviTor.CClient().TrafficCop(1))
 
             ' 26.50 per 1000 less 1.00 for 50,000 and over, every year; the rider has no band.
-            Dim years As DataTable = Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur")
+            Dim years As DataTable = TestData.Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur")
             Assert.Equal("1,275.00", years.Rows(0)("GtdOutlay"))
             Assert.Equal("1,275.00", years.Rows(1)("GtdOutlay"))
             Assert.Empty(boxes.Texts)
@@ -114,7 +110,7 @@ Public Class CalculationTests
             Assert.StartsWith("Could not find rate for sql:", boxes.Texts(0))
             Assert.Contains("tbl03Payor", boxes.Texts(0))
             Assert.Equal("Invalid Payor Age", boxes.Texts(1))
-            Assert.Equal(0, Output("SELECT * FROM tbl08Detail").Rows.Count)
+            Assert.Equal(0, TestData.Output("SELECT * FROM tbl08Detail").Rows.Count)
         End Using
     End Sub
 

@@ -10,10 +10,6 @@ Public Class ProcessTests
         box.SelectedIndex = Enumerable.Range(0, box.Items.Count).First(Function(i) box.GetItemText(box.Items(i)) = text)
     End Sub
 
-    Private Shared Function Output(sql As String) As DataTable
-        Return New DrareTra.Database().GetDataTable(sql, DrareTra.Database.DBType.Output)
-    End Function
-
     <Fact>
     Public Sub AWholeLifeCaseAddedOnTheFormIsProcessedAndPreviewed()
         Using screen As New InputScreen(), boxes As New ModalBoxes()
@@ -31,7 +27,7 @@ Public Class ProcessTests
             Assert.Equal({"The illustration has been processed."}, boxes.Texts)
 
             ' 19 per 1000 at age 30, less the 1.00 reduction from 50,000 on; dividend 1.74 per 1000.
-            Dim year1 As DataRow = Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur").Rows(0)
+            Dim year1 As DataRow = TestData.Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur").Rows(0)
             Assert.Equal({"31", "900.00", "50,000", "87"}, {year1("Age").ToString, year1("GtdOutlay"), year1("GtdDB"), year1("NonGtdCashDiv")})
 
             ' The saved case stores no product code, yet its report opens.
@@ -61,7 +57,7 @@ Public Class ProcessTests
             Assert.Equal({"The illustration has been processed."}, boxes.Texts)
 
             ' Year 1: 10,000 at the 1% guarantee less the 7% surrender charge, and at 3% current.
-            Dim year1 As DataRow = Output("SELECT * FROM tbl08DetailAnnuity WHERE TypeID IS NULL ORDER BY Dur").Rows(0)
+            Dim year1 As DataRow = TestData.Output("SELECT * FROM tbl08DetailAnnuity WHERE TypeID IS NULL ORDER BY Dur").Rows(0)
             Assert.Equal({"56", "10,000.00", "10,100.00", "9,393.00", "10,300.00"}, {year1("AttAge"), year1("PremPaidYr"), year1("GtdAccountValue"), year1("GtdSurrValue"), year1("NonGtdAccountValue")})
         End Using
     End Sub

@@ -25,6 +25,11 @@ Public Class TestData
         Return Path.Combine(dir, "run")
     End Function
 
+    ''' <summary>Rows of the output database, which an illustration run writes.</summary>
+    Public Shared Function Output(sql As String) As DataTable
+        Return New DrareTra.Database().GetDataTable(sql, DrareTra.Database.DBType.Output)
+    End Function
+
     Private Shared Function Quote(s As String) As String
         Return "'" & s & "'"
     End Function
