@@ -46,6 +46,8 @@ Public Class InputFormTests
             Assert.False(view.TermChecked(0))
             Assert.True(view.TraditionalChecked(0))
             Assert.StartsWith("Whole Life", view.FormTitle)
+            ' The dividend accumulation rate of tbl02System, 0.045, as a percent.
+            Assert.Equal("4.5", view.AccumulationRate)
 
             Dim adbOn = view.RiderChecked(0)
             screen.Click("ADBToolStripMenuItem")
@@ -64,6 +66,24 @@ Public Class InputFormTests
             screen.Click("btnAdd")
             Assert.Contains("age", boxes.AllText.ToLower())
             Assert.Equal(before.Rows.Count, screen.Cases().Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheADBAmountIsCheckedAgainstTheRiderRowForTheIssueAge()
+        ' ADB amounts up to 5,000 to issue age 30, up to 100,000 to issue age 65.
+        Using screen As New InputScreen("UPDATE tbl06EditRiders SET MaxIssAge = 30, MaxFaceAmount = 5000 WHERE PlanID = 1 AND Rider = 1",
+                                        "INSERT INTO tbl06EditRiders VALUES (1, 1, 65, 1000, 100000)"), boxes As New ModalBoxes()
+            ' Case 1: Whole Life, issue age 45.
+            screen.Click("btnFirst")
+            screen.Click("ADBToolStripMenuItem")
+            screen.Control("txtADB").Text = "10000"
+            screen.Click("btnProcess")
+            Assert.Equal({"The illustration has been processed."}, boxes.Texts)
+
+            screen.Control("txtIssueAge").Text = "25"
+            screen.Click("btnProcess")
+            Assert.Equal("The ADB is greater than the maximum allowed.", boxes.Texts.Last())
         End Using
     End Sub
 

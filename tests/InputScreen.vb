@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Opens the input form the way the program does, behind the expiry check: the test's own data
-''' copy gets a valid date far ahead, the splash runs the start-up checks, then the form loads.
+''' copy gets a valid date far ahead and the test's own setup statements, the splash runs the
+''' start-up checks, then the form loads.
 ''' </summary>
 Public Class InputScreen
     Implements IDisposable
@@ -9,8 +10,11 @@ Public Class InputScreen
     Public ReadOnly Form As BriraVik.UI
     Public ReadOnly Db As New DrareTra.Database()
 
-    Public Sub New()
+    Public Sub New(ParamArray setup() As String)
         Db.ExecuteSQL("UPDATE tbl00System SET ValidDate = '2099-12-31'", DrareTra.Database.DBType.Main)
+        For Each statement In setup
+            Db.ExecuteSQL(statement, DrareTra.Database.DBType.Main)
+        Next
         Using splash As New BriraVik.Splash()
             splash.Show()
         End Using

@@ -75,7 +75,6 @@ Public Class InputPresenter
 
             Dim connection As DrareTra.Database = New DrareTra.Database()
             inputTable = connection.GetDataTable("SELECT * FROM tbl01UI", DBType.Access)
-            Dim divAccumRate As Double
             Dim systemTable As DataTable = connection.GetDataTable("SELECT * FROM tbl02System", DBType.Access)
 
             divAccumRate = systemTable.Rows(0).Item("DivAccumRate")
@@ -437,8 +436,7 @@ Public Class InputPresenter
                     '
                     If rider = CIllus.eRider.RiderADB Then
                         If view.RiderChecked(RiderIndexConstants.indADB) = True Then
-                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=1) AND (((MaxIssAge)<=" & CInt(issueAge) & _
-                                ") OR ((MaxIssAge)>=" & CInt(issueAge) & "))"
+                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=1) AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 If Val(view.ADBAmount) > CInt(faceTable(0)("MaxFaceAmount").ToString) Then
@@ -467,8 +465,7 @@ Public Class InputPresenter
                         End If
                     ElseIf rider = CIllus.eRider.RiderGIPO Then
                         If view.RiderChecked(RiderIndexConstants.indGIPO) = True Then
-                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=3) AND (((MaxIssAge)<=" & CInt(issueAge) & _
-                                ") OR ((MaxIssAge)>=" & CInt(issueAge) & "))"
+                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=3) AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 ' The GIPO face is capped the same way: it is the base amount
@@ -1371,9 +1368,9 @@ LoopBottom:
             ' it is empty so leave it alone.
             If view.IssueDate = "" Then
             Else
-                dataStr = dataStr & ",IssueDate=#" & CDate(view.IssueDate) & "#"
+                dataStr = dataStr & ",IssueDate=#" & CDate(view.IssueDate).ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "#"
                 fieldStr = fieldStr & " ,IssueDate "
-                insertStr = insertStr & ", #" & CDate(view.IssueDate) & "#"
+                insertStr = insertStr & ", #" & CDate(view.IssueDate).ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "#"
             End If
 
             ' SubCode comes from mintProductIndex for annuities: 4 or 6 gives 1, 5 or 7 gives
