@@ -55,10 +55,13 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstRunCopiesThePreviousUsersAndCasesWithNewUserIds()
-        Using data As New TestData()
+        Using data As New TestData(), boxes As New ModalBoxes()
             Dim db As New DrareTra.Database()
             File.Copy("C:/SALT/Illustration/Data/01Gen01.mdb", "C:/Program Files/SALT/Illustration/Data/01Gen01.mdb")
             db.ExecuteSQL("UPDATE tbl00System SET [Convert] = 1", DrareTra.Database.DBType.Main)
+            ' Old rows may leave a number empty.
+            db.ExecuteSQL("UPDATE tbl01UI SET PayorAge = NULL WHERE CaseID = 1", DrareTra.Database.DBType.OldCaseDB)
+            db.ExecuteSQL("UPDATE tbl01User SET State = NULL WHERE UserID = 2", DrareTra.Database.DBType.OldCaseDB)
             Dim oldUsers = db.GetDataTable("SELECT * FROM tbl01User", DrareTra.Database.DBType.OldCaseDB)
             Dim oldCases = db.GetDataTable("SELECT * FROM tbl01UI ORDER BY CaseID", DrareTra.Database.DBType.OldCaseDB)
 
@@ -77,6 +80,7 @@ Public Class StartTests
                 Assert.Equal(oldUser("UserName"), newUser("UserName"))
             Next
             Assert.False(CBool(db.GetDataTable("SELECT [Convert] FROM tbl00System", DrareTra.Database.DBType.Main).Rows(0)(0)))
+            Assert.Empty(boxes.Texts)
         End Using
     End Sub
 

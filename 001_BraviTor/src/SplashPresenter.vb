@@ -100,7 +100,7 @@ Public Class SplashPresenter
 
     ''' <summary>
     ''' Copies each tbl01UI row from the old database with one INSERT per row. Text columns have
-    ''' their quotes doubled; the other values are appended unquoted.
+    ''' their quotes doubled; the other values are appended unquoted, a null as NULL.
     ''' </summary>
     Private Sub GetPreviousInput(ByVal userIDs As Dictionary(Of String, String))
         Dim dbLayer As New Database
@@ -119,84 +119,84 @@ Public Class SplashPresenter
             sbInsert.Append(", Name")
             sbValues.Append(", '" & Replace(dtRow("Name").ToString, "'", "''") & "'")
             sbInsert.Append(", ProdID")
-            sbValues.Append(", " & dtRow("ProdID"))
+            sbValues.Append(", " & SqlValue(dtRow("ProdID")))
             sbInsert.Append(", ProductType")
-            sbValues.Append(", " & dtRow("ProductType"))
+            sbValues.Append(", " & SqlValue(dtRow("ProductType")))
             sbInsert.Append(", ProductIndex")
-            sbValues.Append(", " & dtRow("ProductIndex"))
+            sbValues.Append(", " & SqlValue(dtRow("ProductIndex")))
             sbInsert.Append(", StateCode")
-            sbValues.Append(", " & dtRow("StateCode"))
+            sbValues.Append(", " & SqlValue(dtRow("StateCode")))
             sbInsert.Append(", Underwriting")
-            sbValues.Append(", " & dtRow("Underwriting"))
+            sbValues.Append(", " & SqlValue(dtRow("Underwriting")))
             sbInsert.Append(", IssueAge")
-            sbValues.Append(", " & dtRow("IssueAge"))
+            sbValues.Append(", " & SqlValue(dtRow("IssueAge")))
             sbInsert.Append(", Gender")
-            sbValues.Append(", " & dtRow("Gender"))
+            sbValues.Append(", " & SqlValue(dtRow("Gender")))
             sbInsert.Append(", Tobacco")
-            sbValues.Append(", " & dtRow("Tobacco"))
+            sbValues.Append(", " & SqlValue(dtRow("Tobacco")))
             sbInsert.Append(", AmountDefined")
-            sbValues.Append(", " & dtRow("AmountDefined"))
+            sbValues.Append(", " & SqlValue(dtRow("AmountDefined")))
             sbInsert.Append(", FaceAmount")
-            sbValues.Append(", " & dtRow("FaceAmount"))
+            sbValues.Append(", " & SqlValue(dtRow("FaceAmount")))
             sbInsert.Append(", GrossPremium")
-            sbValues.Append(", " & dtRow("GrossPremium"))
+            sbValues.Append(", " & SqlValue(dtRow("GrossPremium")))
             sbInsert.Append(", SinglePremium")
-            sbValues.Append(", " & dtRow("SinglePremium"))
+            sbValues.Append(", " & SqlValue(dtRow("SinglePremium")))
             sbInsert.Append(", DivOption")
-            sbValues.Append(", " & dtRow("DivOption"))
+            sbValues.Append(", " & SqlValue(dtRow("DivOption")))
             sbInsert.Append(", CurrentRate")
-            sbValues.Append(", " & dtRow("CurrentRate"))
+            sbValues.Append(", " & SqlValue(dtRow("CurrentRate")))
             sbInsert.Append(", MembershipDues")
-            sbValues.Append(", " & dtRow("MembershipDues"))
+            sbValues.Append(", " & SqlValue(dtRow("MembershipDues")))
             sbInsert.Append(", YearsInforce")
-            sbValues.Append(", " & dtRow("YearsInforce"))
+            sbValues.Append(", " & SqlValue(dtRow("YearsInforce")))
             sbInsert.Append(", SubCode")
-            sbValues.Append(", " & dtRow("SubCode"))
+            sbValues.Append(", " & SqlValue(dtRow("SubCode")))
             sbInsert.Append(", Mode")
-            sbValues.Append(", " & dtRow("Mode"))
+            sbValues.Append(", " & SqlValue(dtRow("Mode")))
             sbInsert.Append(", Council")
             sbValues.Append(", '" & Replace(dtRow("Council").ToString, "'", "''") & "'")
             sbInsert.Append(", CouncilLocation")
             sbValues.Append(", '" & Replace(dtRow("CouncilLocation").ToString, "'", "''") & "'")
             sbInsert.Append(", ADB")
-            sbValues.Append(", " & dtRow("ADB"))
+            sbValues.Append(", " & SqlValue(dtRow("ADB")))
             sbInsert.Append(", UnderwritingADB")
-            sbValues.Append(", " & dtRow("UnderwritingADB"))
+            sbValues.Append(", " & SqlValue(dtRow("UnderwritingADB")))
             sbInsert.Append(", ADBAmount")
-            sbValues.Append(", " & dtRow("ADBAmount"))
+            sbValues.Append(", " & SqlValue(dtRow("ADBAmount")))
             sbInsert.Append(", Waiver")
-            sbValues.Append(", " & dtRow("Waiver"))
+            sbValues.Append(", " & SqlValue(dtRow("Waiver")))
             sbInsert.Append(", UnderwritingWaiver")
-            sbValues.Append(", " & dtRow("UnderwritingWaiver"))
+            sbValues.Append(", " & SqlValue(dtRow("UnderwritingWaiver")))
             sbInsert.Append(", PayorBenefit")
-            sbValues.Append(", " & dtRow("PayorBenefit"))
+            sbValues.Append(", " & SqlValue(dtRow("PayorBenefit")))
             sbInsert.Append(", UnderwritingPayor")
-            sbValues.Append(", " & dtRow("UnderwritingPayor"))
+            sbValues.Append(", " & SqlValue(dtRow("UnderwritingPayor")))
             sbInsert.Append(", PayorAge")
-            sbValues.Append(", " & dtRow("PayorAge"))
+            sbValues.Append(", " & SqlValue(dtRow("PayorAge")))
             sbInsert.Append(", GIPO")
-            sbValues.Append(", " & dtRow("GIPO"))
+            sbValues.Append(", " & SqlValue(dtRow("GIPO")))
             sbInsert.Append(", CurrentCreditedRate")
-            sbValues.Append(", " & dtRow("CurrentCreditedRate"))
+            sbValues.Append(", " & SqlValue(dtRow("CurrentCreditedRate")))
             sbInsert.Append(", CurrentNonGtdSettleRate")
-            sbValues.Append(", " & dtRow("CurrentNonGtdSettleRate"))
+            sbValues.Append(", " & SqlValue(dtRow("CurrentNonGtdSettleRate")))
             sbInsert.Append(", MaturityAge")
-            sbValues.Append(", " & dtRow("MaturityAge"))
+            sbValues.Append(", " & SqlValue(dtRow("MaturityAge")))
             ' A null IssueDate leaves the column out of the statement. Other dates are written
-            ' between # delimiters.
+            ' year first between # delimiters, which Jet reads the same in every locale.
             If Not dtRow("IssueDate") Is DBNull.Value Then
                 sbInsert.Append(", IssueDate")
-                sbValues.Append(", #" & dtRow("IssueDate") & "#")
+                sbValues.Append(", #" & CDate(dtRow("IssueDate")).ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "#")
             End If
             sbInsert.Append(", NumChildren")
-            sbValues.Append(", " & dtRow("NumChildren"))
+            sbValues.Append(", " & SqlValue(dtRow("NumChildren")))
             sbInsert.Append(", TermTo25Rider")
-            sbValues.Append(", " & dtRow("TermTo25Rider"))
+            sbValues.Append(", " & SqlValue(dtRow("TermTo25Rider")))
             ' The column list closes here and ends with VALUES, and sbValues closes its own
             ' parenthesis. Together they give, for example, INSERT INTO tbl01UI (UserID, Name,
             ' ...) VALUES (12, 'it''s', ...).
             sbInsert.Append(", TermTo25RiderUnits) VALUES ")
-            sbValues.Append(", " & dtRow("TermTo25RiderUnits") & ")")
+            sbValues.Append(", " & SqlValue(dtRow("TermTo25RiderUnits")) & ")")
 
             dbLayer.ExecuteSQL(sbInsert.ToString & sbValues.ToString, DrareTra.Database.DBType.CaseDB)
             ' Both builders are cleared so each statement holds exactly one row.
@@ -232,7 +232,7 @@ Public Class SplashPresenter
             sbValues.Append(", '" & Replace(dtRow("Address2").ToString, "'", "''") & "'")
             sbValues.Append(", '" & Replace(dtRow("City").ToString, "'", "''") & "'")
             ' State is a lookup ID, so it is written unquoted.
-            sbValues.Append(", " & dtRow("State"))
+            sbValues.Append(", " & SqlValue(dtRow("State")))
             sbValues.Append(", '" & Replace(dtRow("Zip").ToString, "'", "''") & "'")
             sbValues.Append(", '" & Replace(dtRow("Telephone").ToString, "'", "''") & "')")
             dbLayer.ExecuteSQL(strInsert & sbValues.ToString, DrareTra.Database.DBType.CaseDB)
@@ -243,6 +243,13 @@ Public Class SplashPresenter
 
         Return result
 
+    End Function
+
+    ''' <summary>
+    ''' An unquoted value for an INSERT: a null becomes NULL, which an empty value would not.
+    ''' </summary>
+    Private Function SqlValue(ByVal value As Object) As String
+        Return If(IsDBNull(value), "NULL", CStr(value))
     End Function
 
 #End Region
