@@ -81,6 +81,8 @@ Public Class ReportPresenter
     ''' Generates the reports and displays the the Form displayed on Screen
     ''' </summary>
     Public Sub ShowReport()
+        ' A master report that Initialize could not load has already been reported there.
+        If masterReport Is Nothing Then Exit Sub
         view.LoadReportPreview(masterReport)
         If Not gblnPreview Then
             view.PrintReport()
@@ -96,6 +98,7 @@ Public Class ReportPresenter
         Dim subreport As C1Report
         Dim newField As Field
         Dim dom As New Xml.XmlDocument
+        If template Is Nothing Then Exit Sub
         dom.Load("C:\Fabrikam\Illustration\Data\Reports.xml")
 
         newField = New Field()
