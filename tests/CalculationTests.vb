@@ -99,6 +99,32 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
+    Public Sub ARiderThePlanDefinesNoValuesForAddsNoPremium()
+        Using data As New TestData(), boxes As New ModalBoxes()
+            ' Term to 70-10 has no ADB values (tbl06ValueDefn ValueID 5).
+            Call New DrareTra.Database().ExecuteSQL("UPDATE tbl01UI SET ADB = 1, ADBAmount = 10000 WHERE CaseID = 2", DrareTra.Database.DBType.Main)
+
+            Assert.True(New BraviTor.CClient().TrafficCop(2))
+
+            Assert.Equal("425.00", TestData.Output("SELECT * FROM tbl08DetailTerm WHERE TypeID IS NULL ORDER BY Dur").Rows(0)("GtdOutlay"))
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnErrorWhileReadingTheRatesFailsTheRun()
+        Using data As New TestData(), boxes As New ModalBoxes()
+            ' The premium's value definition, read after the death benefit's, has no cease value.
+            Call New DrareTra.Database().ExecuteSQL("UPDATE tbl06ValueDefn SET CeaseValue = NULL WHERE ProdID = 1 AND ValueID = 1", DrareTra.Database.DBType.Main)
+
+            Assert.False(New BraviTor.CClient().TrafficCop(1))
+
+            Assert.Contains("CO1_bas.ReadInData", boxes.AllText)
+            Assert.Equal(0, TestData.Output("SELECT * FROM tbl08Detail").Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MissingPayorRateIsReportedAndNothingIsComputed()
         Using data As New TestData(), boxes As New ModalBoxes()
             ' The payor rates run to payor age 70.

@@ -42,6 +42,22 @@ Public Class ProcessTests
     End Sub
 
     <Fact>
+    Public Sub AGivenPremiumWithNoBandsBuysTheFaceItPaysFor()
+        Using screen As New InputScreen("UPDATE tbl01UI SET AmountDefined = 1, GrossPremium = 275 WHERE CaseID = 1",
+                                        "UPDATE tbl06Products SET PolicyFee = 10 WHERE ProdID = 1",
+                                        "DELETE FROM tbl03BandList WHERE ProdID = 1"), boxes As New ModalBoxes()
+            screen.Click("btnFirst")
+            screen.Click("btnProcess")
+            Assert.Contains("Could not find banding premium reduction.  Processing will continue without reduction.", boxes.Texts)
+            Assert.Equal("The illustration has been processed.", boxes.Texts.Last())
+
+            ' 275 less the 10 policy fee buys 10 units at 26.50 per 1000.
+            Dim year1 As DataRow = TestData.Output("SELECT * FROM tbl08Detail WHERE TypeID IS NULL ORDER BY Dur").Rows(0)
+            Assert.Equal({"275.00", "10,000"}, {year1("GtdOutlay"), year1("GtdDB")})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnAnnuityAddedOnTheFormIsProcessed()
         Using screen As New InputScreen(), boxes As New ModalBoxes()
             screen.Click("btnFirst")

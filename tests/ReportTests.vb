@@ -62,6 +62,34 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ARiderPageOfAnAnnuityFollowsItsTwoPages()
+        Using screen As New InputScreen("UPDATE tbl01UI SET ADB = 1, ADBAmount = 10000 WHERE CaseID = 3"), boxes As New ModalBoxes()
+            screen.Click("btnLast")
+            screen.Click("AllPagesToolStripMenuItem")
+            Using window = ReportWindow()
+                ' Cover, explanation, definitions and the ADB rider page.
+                Dim shown = Pages(window)
+                Assert.Equal(4, shown.Length)
+                Assert.Contains("Page 3 of 3", shown(3))
+            End Using
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AUserWithNoStateStillGetsTheReport()
+        Using screen As New InputScreen("UPDATE tbl01User SET State = NULL WHERE UserID = 1"), boxes As New ModalBoxes()
+            screen.Click("btnFirst")
+            screen.Click("AllPagesToolStripMenuItem")
+            Using window = ReportWindow()
+                Assert.Equal(7, Pages(window).Length)
+                Assert.Contains("Tampa, , 33601", Pages(window)(0))
+            End Using
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintAllWritesOneSheetAPageAndLeavesNoWindow()
         Using screen As New InputScreen(), boxes As New ModalBoxes()
             screen.Click("btnFirst")

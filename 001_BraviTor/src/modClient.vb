@@ -369,7 +369,7 @@ Module modClient
             End If
 
             If Not IsDBNull(dtUT01User.Rows(0).Item("City").ToString) Or Not IsDBNull(dtUT01User.Rows(0).Item("State").ToString) Or Not IsDBNull(dtUT01User.Rows(0).Item("Zip").ToString) Then
-                gastrAddress(i) = dtUT01User.Rows(0).Item("City").ToString & sysLU(10, CInt(dtUT01User.Rows(0).Item("State").ToString), "SN") & " " & dtUT01User.Rows(0).Item("Zip").ToString
+                gastrAddress(i) = dtUT01User.Rows(0).Item("City").ToString & sysLU(10, CInt(GetEnteredValue(dtUT01User.Rows(0).Item("State"), 0)), "SN") & " " & dtUT01User.Rows(0).Item("Zip").ToString
                 If gastrAddress(i) = "" Then
 
                     'This would cause the label to spread the address lines to the next label
@@ -609,12 +609,11 @@ Module modClient
             '----------------------------------------------------------------------------------------
             If gblnAdb Then
                 rowValue = dtDA06PROD.Select("[ValueID]=5")
-                fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
-                    fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
-                End If
-
                 If rowValue.Length > 0 Then
+                    fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
+                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                        fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
+                    End If
                     lintStartPeriod = 1
                     lstrFormatDB = SetFormat(CInt(rowValue(0).Item("FormatType")), pintGender, pintTobacco, pintUW)
                     ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl03ADB", lstrFormatDB, "Age", lintStartPeriod, masngADBPrem, pintAge + lintStartPeriod - 1, fintGPeriod + pintAge, pintProdId, pintSubCode)
@@ -626,12 +625,12 @@ Module modClient
             '----------------------------------------------------------------------------------------
             If gblnWaiver Then
                 rowValue = dtDA06PROD.Select("[ValueID]=4")
-                fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
-                    fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
-                End If
-                fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                 If rowValue.Length > 0 Then
+                    fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
+                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                        fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
+                    End If
+                    fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                     lintStartPeriod = 1
                     lstrFormatDB = SetFormat(CInt(rowValue(0).Item("FormatType")), pintGender, pintTobacco, pintUW)
                     ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl03WP", lstrFormatDB, "Age", lintStartPeriod, masngWPPrem, pintAge + lintStartPeriod - 1, fintGPeriod + pintAge, pintProdId, pintSubCode)
@@ -640,15 +639,15 @@ Module modClient
 
             If gblnPayor Then
                 rowValue = dtDA06PROD.Select("[ValueID]=6")
-                fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
-                    fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
-                End If
-                fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
-
-                ' Premium
                 If rowValue.Length > 0 Then
+                    fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
+
+                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                        fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
+                    End If
+                    fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
+
+                    ' Premium
                     lintStartPeriod = 1
                     ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl03Payor", "Age " & pintAge, "PayorAge", 1, masngPayorPrem, gintPayorAge, gintPayorAge, pintProdId, pintSubCode)
                     If masngPayorPrem(1) = 0 Then
@@ -664,12 +663,12 @@ Module modClient
             'Guaranteed Increasing Purchase Option
             If gblnGIPO Then
                 rowValue = dtDA06PROD.Select("[ValueID]=7")
-                fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
-                    fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
-                End If
-                fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                 If rowValue.Length > 0 Then
+                    fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
+                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                        fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
+                    End If
+                    fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                     lintStartPeriod = 1
                     lstrFormatDB = SetFormat(CInt(rowValue(0).Item("FormatType")), pintGender, pintTobacco, pintUW)
                     ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl03GIR", lstrFormatDB, "Age", lintStartPeriod, masngGIPOPrem, pintAge + lintStartPeriod - 1, pintAge + lintStartPeriod - 1, pintProdId, pintSubCode)
@@ -679,11 +678,11 @@ Module modClient
             ' Term to 25 Rider
             If gblnTermRider Then
                 rowValue = dtDA06PROD.Select("[ValueID]=11")
-                fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
-                End If
-                fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                 If rowValue.Length > 0 Then
+                    fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
+                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    End If
+                    fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                     lintStartPeriod = 1
                     If CInt(rowValue(0).Item("ValueVariation")) = CIllus.eTableType.TableConstant Then
                         For lintPremPeriod = 1 To fintGPeriod
@@ -1000,6 +999,8 @@ Not_Next_Row:
 
         Catch ex As Exception
 
+            ' The run stops here, so no duration is returned for the caller to accumulate.
+            ReadInData = -1
             gerrHandler.HandleError(ex)
 
         Finally
@@ -1231,7 +1232,11 @@ Not_Next_Row:
 
             Else
                 MsgBox("Could not find banding premium reduction.  Processing will continue without reduction.")
+                pdblTotalInput = pdblTotalInput - psngPolFee * psngModeFactor
                 sngTotal = pdblTotalInput / psngModeFactor / psngPremPerThou * 1000
+                If pintProdId > 0 Then
+                    mdblUnits = RoundFn(sngTotal / 1000, 3)
+                End If
 
             End If
 
@@ -1625,106 +1630,107 @@ Print_total_not_needed:
         lintYrCtr = 0
 
         ObjDB.OpenConnection(Database.DBType.Aspdb)
-        ObjDB.ExecuteSQL("Delete *.* from tbl08DetailAnnuity", Database.DBType.Aspdb)
+        Try
+            ObjDB.ExecuteSQL("Delete *.* from tbl08DetailAnnuity", Database.DBType.Aspdb)
 
-        'Accumulate the values and put out the first ten years and years 15, 20 and 30
-        For lintYrBar = 1 To gintLastDur
-            'get the total cash value
-
-            If lintYrBar = 1 Then
-                If gadblBasePrem(2) <> 0 Then
-                    madblTotalCVGtd(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngGtdInterest, 1, msngModeFactor), 2)
-                    adblAccumBaseDivMonthly(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngCurrentAccumRate, 1, msngModeFactor), 2)
-                Else
-                    madblTotalCVGtd(lintYrBar) = 0
-                    adblAccumBaseDivMonthly(lintYrBar) = 0
-                End If
-
-                madblTotalCVGtd(lintYrBar) = madblTotalCVGtd(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngGtdInterest)
-                adblAccumBaseDivMonthly(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngCurrentAccumRate)
-            Else
-                madblTotalCVGtd(lintYrBar) = RoundFn(madblTotalCVGtd(lintYrBar - 1) * (1 + gsngGtdInterest), 2)
-                adblAccumBaseDivMonthly(lintYrBar) = RoundFn(adblAccumBaseDivMonthly(lintYrBar - 1) * (1 + gsngCurrentAccumRateRenewal), 2)
-                If gadblBasePrem(lintYrBar) <> 0 Then
-                    madblTotalCVGtd(lintYrBar) = madblTotalCVGtd(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngGtdInterest, 1, msngModeFactor), 2)
-                    adblAccumBaseDivMonthly(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngCurrentAccumRateRenewal, 1, msngModeFactor), 2)
-                End If
-            End If
-
-            If gasngSC(lintYrBar) > 0 Then
-                If lintYrBar = 1 Then
-                    dblNFYAccumRateGtd = 0
-                Else
-                    dblNFYAccumRateGtd = madblTotalCVGtd(lintYrBar - 1)
-                End If
-                adblTotalCV(lintYrBar) = madblTotalCVGtd(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblNFYAccumRateGtd * gasngSC(lintYrBar)
+            'Accumulate the values and put out the first ten years and years 15, 20 and 30
+            For lintYrBar = 1 To gintLastDur
+                'get the total cash value
 
                 If lintYrBar = 1 Then
-                    dblNFYAccumRate = 0
+                    If gadblBasePrem(2) <> 0 Then
+                        madblTotalCVGtd(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngGtdInterest, 1, msngModeFactor), 2)
+                        adblAccumBaseDivMonthly(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngCurrentAccumRate, 1, msngModeFactor), 2)
+                    Else
+                        madblTotalCVGtd(lintYrBar) = 0
+                        adblAccumBaseDivMonthly(lintYrBar) = 0
+                    End If
+
+                    madblTotalCVGtd(lintYrBar) = madblTotalCVGtd(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngGtdInterest)
+                    adblAccumBaseDivMonthly(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngCurrentAccumRate)
                 Else
-                    dblNFYAccumRate = adblAccumBaseDivMonthly(lintYrBar - 1)
+                    madblTotalCVGtd(lintYrBar) = RoundFn(madblTotalCVGtd(lintYrBar - 1) * (1 + gsngGtdInterest), 2)
+                    adblAccumBaseDivMonthly(lintYrBar) = RoundFn(adblAccumBaseDivMonthly(lintYrBar - 1) * (1 + gsngCurrentAccumRateRenewal), 2)
+                    If gadblBasePrem(lintYrBar) <> 0 Then
+                        madblTotalCVGtd(lintYrBar) = madblTotalCVGtd(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngGtdInterest, 1, msngModeFactor), 2)
+                        adblAccumBaseDivMonthly(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngCurrentAccumRateRenewal, 1, msngModeFactor), 2)
+                    End If
                 End If
-                adblSurrCharge(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblNFYAccumRate * gasngSC(lintYrBar)
-            Else
-                adblTotalCV(lintYrBar) = madblTotalCVGtd(lintYrBar)
-                adblSurrCharge(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar)
-            End If
 
-            If lintYrBar = gintLastDur Then
-                If gsngCurrentAccumRate - gsngCurrentAccumRateRenewal > 0.001 Or gsngCurrentAccumRate - gsngCurrentAccumRateRenewal < -0.001 Then
-                    gdblCurrentYield = SolveFor(adblSurrCharge(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, gintLastDur)
+                If gasngSC(lintYrBar) > 0 Then
+                    If lintYrBar = 1 Then
+                        dblNFYAccumRateGtd = 0
+                    Else
+                        dblNFYAccumRateGtd = madblTotalCVGtd(lintYrBar - 1)
+                    End If
+                    adblTotalCV(lintYrBar) = madblTotalCVGtd(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblNFYAccumRateGtd * gasngSC(lintYrBar)
+
+                    If lintYrBar = 1 Then
+                        dblNFYAccumRate = 0
+                    Else
+                        dblNFYAccumRate = adblAccumBaseDivMonthly(lintYrBar - 1)
+                    End If
+                    adblSurrCharge(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblNFYAccumRate * gasngSC(lintYrBar)
                 Else
-                    gdblCurrentYield = gsngCurrentAccumRate
+                    adblTotalCV(lintYrBar) = madblTotalCVGtd(lintYrBar)
+                    adblSurrCharge(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar)
                 End If
 
-                If gintLastDur < 10 Then
-                    gdblCurrentYieldAt10 = 0
-                ElseIf gintLastDur = 10 Then
-                    gdblCurrentYieldAt10 = gdblCurrentYield
+                If lintYrBar = gintLastDur Then
+                    If gsngCurrentAccumRate - gsngCurrentAccumRateRenewal > 0.001 Or gsngCurrentAccumRate - gsngCurrentAccumRateRenewal < -0.001 Then
+                        gdblCurrentYield = SolveFor(adblSurrCharge(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, gintLastDur)
+                    Else
+                        gdblCurrentYield = gsngCurrentAccumRate
+                    End If
+
+                    If gintLastDur < 10 Then
+                        gdblCurrentYieldAt10 = 0
+                    ElseIf gintLastDur = 10 Then
+                        gdblCurrentYieldAt10 = gdblCurrentYield
+                    End If
+                ElseIf lintYrBar = 10 Then
+                    If gsngCurrentAccumRate - gsngCurrentAccumRateRenewal > 0.001 Or gsngCurrentAccumRate - gsngCurrentAccumRateRenewal < -0.001 Then
+                        gdblCurrentYieldAt10 = SolveFor(adblSurrCharge(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, 10)
+                    Else
+                        gdblCurrentYieldAt10 = gsngCurrentAccumRate
+                    End If
                 End If
-            ElseIf lintYrBar = 10 Then
-                If gsngCurrentAccumRate - gsngCurrentAccumRateRenewal > 0.001 Or gsngCurrentAccumRate - gsngCurrentAccumRateRenewal < -0.001 Then
-                    gdblCurrentYieldAt10 = SolveFor(adblSurrCharge(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, 10)
-                Else
-                    gdblCurrentYieldAt10 = gsngCurrentAccumRate
-                End If
-            End If
 
-            If lintYrBar <= 10 Or lintYrBar = 15 Or lintYrBar = 20 Or lintYrBar = 30 Then
-                lintYrCtr = lintYrCtr + 1
-                strTableName = "tbl08DetailAnnuity"
+                If lintYrBar <= 10 Or lintYrBar = 15 Or lintYrBar = 20 Or lintYrBar = 30 Then
+                    lintYrCtr = lintYrCtr + 1
+                    strTableName = "tbl08DetailAnnuity"
 
-                strFields = "CaseID, AgentID, Dur, AttAge, ContractYear, PremPaidYr, GtdAccountValue, GtdSurrValue, NonGtdAccountValue, NonGtdSurrValue"
+                    strFields = "CaseID, AgentID, Dur, AttAge, ContractYear, PremPaidYr, GtdAccountValue, GtdSurrValue, NonGtdAccountValue, NonGtdSurrValue"
 
-                strValues = "0, 0, " & Format(lintYrBar, strNumber) & ", '" & Format(gintIssueAge + lintYrBar, strNumber) & "', " & vbCrLf
-                strValues = strValues & "'" & Format(lintYrBar, strNumber) & "', '" & Format(gadblBasePrem(lintYrBar), strCurrency) & "', " & vbCrLf
-                strValues = strValues & "'" & Format(madblTotalCVGtd(lintYrBar), strCurrency) & "', '" & Format(adblTotalCV(lintYrBar), strCurrency) & "', " & vbCrLf
-                strValues = strValues & "'" & Format(adblAccumBaseDivMonthly(lintYrBar), strCurrency) & "', '" & Format(adblSurrCharge(lintYrBar), strCurrency) & "'"
+                    strValues = "0, 0, " & Format(lintYrBar, strNumber) & ", '" & Format(gintIssueAge + lintYrBar, strNumber) & "', " & vbCrLf
+                    strValues = strValues & "'" & Format(lintYrBar, strNumber) & "', '" & Format(gadblBasePrem(lintYrBar), strCurrency) & "', " & vbCrLf
+                    strValues = strValues & "'" & Format(madblTotalCVGtd(lintYrBar), strCurrency) & "', '" & Format(adblTotalCV(lintYrBar), strCurrency) & "', " & vbCrLf
+                    strValues = strValues & "'" & Format(adblAccumBaseDivMonthly(lintYrBar), strCurrency) & "', '" & Format(adblSurrCharge(lintYrBar), strCurrency) & "'"
 
-                strSQL = "INSERT INTO " & strTableName & " ( " & strFields & " )" & vbCrLf
-                strSQL = strSQL & "SELECT " & strValues
+                    strSQL = "INSERT INTO " & strTableName & " ( " & strFields & " )" & vbCrLf
+                    strSQL = strSQL & "SELECT " & strValues
 
-                ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
-
-                'reset the worksheet every sixth row
-                If lintYrCtr Mod 5 = 0 Then
-                    strSQL = "INSERT INTO " & strTableName & " ( TypeID )" & vbCrLf
-                    strSQL = strSQL & "SELECT 1"
                     ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
+
+                    'reset the worksheet every sixth row
+                    If lintYrCtr Mod 5 = 0 Then
+                        strSQL = "INSERT INTO " & strTableName & " ( TypeID )" & vbCrLf
+                        strSQL = strSQL & "SELECT 1"
+                        ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
+                    End If
                 End If
-            End If
-        Next lintYrBar
+            Next lintYrBar
 
-        sngAccumRateGtd = GetPayoutFactor("G", 10)
+            sngAccumRateGtd = GetPayoutFactor("G", 10)
 
-        gsngGtdPayout = RoundFn(madblTotalCVGtd(gintLastDur) / 1000 * sngAccumRateGtd, 2)
+            gsngGtdPayout = RoundFn(madblTotalCVGtd(gintLastDur) / 1000 * sngAccumRateGtd, 2)
 
-        sngAccumRate = GetPayoutFactor("C", 10)
+            sngAccumRate = GetPayoutFactor("C", 10)
 
-        gsngNonGtdPayout = RoundFn(adblAccumBaseDivMonthly(gintLastDur) / 1000 * sngAccumRate, 2)
-
-
-        ObjDB.CloseConnection(Database.DBType.Aspdb)
+            gsngNonGtdPayout = RoundFn(adblAccumBaseDivMonthly(gintLastDur) / 1000 * sngAccumRate, 2)
+        Finally
+            ObjDB.CloseConnection(Database.DBType.Aspdb)
+        End Try
 
     End Sub
 

@@ -290,9 +290,10 @@ Module modIllus
             If pintValueVariation = CIllus.eTableType.TableIssueAge Then
                 ' For issue-age tables only the first returned row is used. Its rate is copied
                 ' into every slot from plngFirstValue to plngLastValue, with the last value capped
-                ' at 100. Example: first 45, last 48 writes four copies starting at
-                ' pintInitialArrayIndex.
-                plngLastValue = MIN(plngLastValue, 100)
+                ' at 100; no last value runs to 100, and one below the first narrows to the first.
+                ' Example: first 45, last 48 writes four copies starting at pintInitialArrayIndex.
+                If plngLastValue = -999 Then plngLastValue = 100
+                plngLastValue = MIN(MAX(plngLastValue, plngFirstValue), 100)
 
                 For lngTemp = plngFirstValue To plngLastValue
                     pasngOutput(lngArrayIndex) = GetEnteredValue(CSng(objTmpRecordSet.Rows(0).Item(pstrDataFieldName).ToString()))

@@ -163,9 +163,9 @@ Module modOutput
                 End If
 
                 If Not IsDBNull(dts02.Rows(0).Item("City").ToString) Or Not IsDBNull(dts02.Rows(0).Item("State").ToString) Or Not IsDBNull(dts02.Rows(0).Item("Zip").ToString) Then
-                    ' The State column must hold a number, since it goes through CInt before the
-                    ' table 10 lookup. The line always reads "City, state, Zip".
-                    gastrAddress(intCount) = dts02.Rows(0).Item("City").ToString & ", " & sysLU(10, CInt(dts02.Rows(0).Item("State").ToString), "SN") & ", " & dts02.Rows(0).Item("Zip").ToString
+                    ' A null State finds no table 10 entry and leaves the state empty. The line
+                    ' always reads "City, state, Zip".
+                    gastrAddress(intCount) = dts02.Rows(0).Item("City").ToString & ", " & sysLU(10, CInt(GetEnteredValue(dts02.Rows(0).Item("State"), 0)), "SN") & ", " & dts02.Rows(0).Item("Zip").ToString
 
                     If gastrAddress(intCount) = "" Then
                         gastrAddress(intCount) = " "
@@ -238,9 +238,11 @@ Module modOutput
 
                 ' Term and graded benefit reports never fill the dividends page, so the detail and
                 ' summary pages move up one. Page ID 5 becomes page 4 and page ID 6 becomes page
-                ' 5.
+                ' 5. FS, T25 and annuity reports have only pages 1 and 2, so their riders follow page 2.
                 If (CIllus_definst.genuReportType = CIllus.eReportType.ReportTerm Or CIllus_definst.genuReportType = CIllus.eReportType.ReportGradedBenefit) And intPageID >= 5 Then
                     intPageNum = intPageID - 1
+                ElseIf (CIllus_definst.genuReportType = CIllus.eReportType.ReportFS Or CIllus_definst.genuReportType = CIllus.eReportType.ReportT25 Or CIllus_definst.genuReportType = CIllus.eReportType.ReportAnnuity) And intPageID >= 3 Then
+                    intPageNum = 2
                 Else
                     intPageNum = intPageID
                 End If
