@@ -254,7 +254,7 @@ Public Class InputPresenter
                     rider = CIllus.eRider.Base
                 Else
                     ' End of loop once every rider has been checked.
-                    If ridCtr > 4 Then
+                    If ridCtr > RiderIndexConstants.indTermChildren Then
                         Exit While
                     End If
 
@@ -436,7 +436,7 @@ Public Class InputPresenter
                     '
                     If rider = CIllus.eRider.RiderADB Then
                         If view.RiderChecked(RiderIndexConstants.indADB) = True Then
-                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=1) AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
+                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=" & CIllus.eRider.RiderADB & ") AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 If Val(view.ADBAmount) > CInt(faceTable(0)("MaxFaceAmount").ToString) Then
@@ -465,7 +465,7 @@ Public Class InputPresenter
                         End If
                     ElseIf rider = CIllus.eRider.RiderGIPO Then
                         If view.RiderChecked(RiderIndexConstants.indGIPO) = True Then
-                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=3) AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
+                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=" & CIllus.eRider.RiderGIPO & ") AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 ' The GIPO face is capped the same way: it is the base amount
@@ -686,8 +686,8 @@ LoopBottom:
     ''' <summary>
     ''' The prepared-by list is always reloaded. With loadUserOnly set, only that list is
     ''' refreshed and the current user is reselected. Otherwise every lookup combo is filled
-    ''' from the joined lookup rows, using the Index values 5, 7, 9, 10 and 11 to pick the rows
-    ''' for each combo.
+    ''' from the joined lookup rows, using each list's CIllus.eLookupDescription Index to pick
+    ''' its rows.
     ''' </summary>
     Public Sub LoadComboBoxes(Optional ByVal loadUserOnly As Boolean = False)
         Dim selectStr As String
@@ -705,13 +705,13 @@ LoopBottom:
             table = connection.GetDataTable(selectStr, DBType.Access)
 
             ' This is in the View variable that loads the individual combo boxes.
-            view.LoadDivOption(table.Select("Index = 5"))
-            view.LoadGender(table.Select("Index = 7"))
+            view.LoadDivOption(table.Select("Index = " & CIllus.eLookupDescription.LookupDivOption))
+            view.LoadGender(table.Select("Index = " & CIllus.eLookupDescription.LookupGender))
 
-            view.LoadTobacco(table.Select("Index = 9"))
-            view.LoadStateCode(table.Select("Index = 10"))
+            view.LoadTobacco(table.Select("Index = " & CIllus.eLookupDescription.LookupTobacco))
+            view.LoadStateCode(table.Select("Index = " & CIllus.eLookupDescription.LookupState))
 
-            view.LoadAssessment(table.Select("Index = 11"))
+            view.LoadAssessment(table.Select("Index = " & CIllus.eLookupDescription.LookupMode))
         End If
 
     End Sub
@@ -737,7 +737,7 @@ LoopBottom:
 
         ' Modify menu buttons for preview and print.
         ' Preview. Page 6 is the beginning of the past begining rider pages
-        For ridCtr = 0 To 4
+        For ridCtr = 0 To RiderIndexConstants.indTermChildren
             view.PreviewRiderEnabled(ridCtr) = view.RiderChecked(ridCtr)
             view.PrintRiderEnabled(ridCtr) = view.RiderChecked(ridCtr)
         Next
@@ -1034,7 +1034,7 @@ LoopBottom:
         End If
 
         ' Enable Payor Benefit;
-        If view.RiderChecked(2) = True Then
+        If view.RiderChecked(RiderIndexConstants.indPayor) = True Then
             view.PayorLabelEnabled = True
             view.PayorTextBoxEnabled = True
         Else

@@ -134,20 +134,20 @@ Public Class ReportPresenter
             If genuReportTypeCP = CIllus.eReportType.ReportCoverPage Then
                 GetReportName = "rpt08page00Cover"
             Else
-                GetReportName = "rpt08page00" & sysLU(15, genuReportTypeCP, "SN")
+                GetReportName = "rpt08page00" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportTypeCP, "SN")
             End If
         ElseIf ID = 1 Then
-            GetReportName = "rpt08page01" & sysLU(15, genuReportType, "SN")
+            GetReportName = "rpt08page01" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportType, "SN")
         ElseIf ID = 2 Then
-            GetReportName = "rpt08page02" & sysLU(15, genuReportType, "SN")
+            GetReportName = "rpt08page02" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportType, "SN")
         ElseIf ID = 3 Then
-            GetReportName = "rpt08page03" & sysLU(15, genuReportType, "SN")
+            GetReportName = "rpt08page03" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportType, "SN")
         ElseIf ID = 4 And (genuReportType = CIllus.eReportType.ReportTrad Or genuReportType = CIllus.eReportType.ReportFE Or genuReportType = CIllus.eReportType.ReportSPWL) Then
-            GetReportName = "rpt08page04" & sysLU(15, genuReportType, "SN")
+            GetReportName = "rpt08page04" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportType, "SN")
         ElseIf ID = 5 Then
-            GetReportName = "rpt08page05" & sysLU(15, genuReportType, "SN")
+            GetReportName = "rpt08page05" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportType, "SN")
         ElseIf ID = 6 Then
-            GetReportName = "rpt08page06" & sysLU(15, genuReportType, "SN")
+            GetReportName = "rpt08page06" & sysLU(CIllus.eLookupDescription.LookupReportType, genuReportType, "SN")
         ElseIf ID = 7 And gblnAdb Then
             GetReportName = "rpt08page01Rider"
         ElseIf ID = 8 And gblnWaiver Then

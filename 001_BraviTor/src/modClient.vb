@@ -124,21 +124,21 @@ Module modClient
     Private Function SetFormat(ByVal pintType As Integer, ByVal pintGender As CIllus.eGenderConstants, ByRef pintTobacco As CIllus.eTobacco, ByVal pintUW As CIllus.eUnderwriting) As String
 
         Select Case pintType
-            Case 8
+            Case CIllus.eRateFormat.RateZ
                 Return "Z"
-            Case 7
+            Case CIllus.eRateFormat.RateT
                 Return "T" & pintTobacco
-            Case 6
+            Case CIllus.eRateFormat.RateU
                 Return "U" & pintUW
-            Case 5
+            Case CIllus.eRateFormat.RateG
                 Return "G" & pintGender
-            Case 4
+            Case CIllus.eRateFormat.RateUT
                 Return "U" & pintUW & "T" & pintTobacco
-            Case 3
+            Case CIllus.eRateFormat.RateGT
                 Return "G" & pintGender & "T" & pintTobacco
-            Case 2
+            Case CIllus.eRateFormat.RateGU
                 Return "G" & pintGender & "U" & pintUW
-            Case 1
+            Case CIllus.eRateFormat.RateGUT
                 Return "G" & pintGender & "U" & pintUW & "T" & pintTobacco
             Case Else
                 Return ""
@@ -303,9 +303,9 @@ Module modClient
 
         If genuProdID = CClient.eProdID.ProdIDFFreshStart Or genuProdID = CClient.eProdID.ProdIDMFreshStart Or genuProdID = CClient.eProdID.ProdIDFNewHorizons80 Or genuProdID = CClient.eProdID.ProdIDMNewHorizons80 Then
             gdblAmountGiven = 1000
-            gintAmountChoice = 0
+            gintAmountChoice = CIllus.ePremiumFace.pfGivenFace
         Else
-            If CInt(dtUI.Rows(0).Item("AmountDefined").ToString) = 1 Then
+            If CInt(dtUI.Rows(0).Item("AmountDefined").ToString) = AmountOptions.GrossAmount Then
                 gdblAmountGiven = CDbl(dtUI.Rows(0).Item("GrossPremium").ToString)
             Else
                 gdblAmountGiven = CDbl(dtUI.Rows(0).Item("FaceAmount").ToString)
@@ -369,7 +369,7 @@ Module modClient
             End If
 
             If Not IsDBNull(dtUT01User.Rows(0).Item("City").ToString) Or Not IsDBNull(dtUT01User.Rows(0).Item("State").ToString) Or Not IsDBNull(dtUT01User.Rows(0).Item("Zip").ToString) Then
-                gastrAddress(i) = dtUT01User.Rows(0).Item("City").ToString & sysLU(10, CInt(GetEnteredValue(dtUT01User.Rows(0).Item("State"), 0)), "SN") & " " & dtUT01User.Rows(0).Item("Zip").ToString
+                gastrAddress(i) = dtUT01User.Rows(0).Item("City").ToString & sysLU(CIllus.eLookupDescription.LookupState, CInt(GetEnteredValue(dtUT01User.Rows(0).Item("State"), 0)), "SN") & " " & dtUT01User.Rows(0).Item("Zip").ToString
                 If gastrAddress(i) = "" Then
 
                     'This would cause the label to spread the address lines to the next label
@@ -476,7 +476,7 @@ Module modClient
             gstrPlanName = dtDA06PROD.Rows(0).Item("PlanName").ToString
             msngPolFee = CSng(dtDA06PROD.Rows(0).Item("PolicyFee").ToString)
 
-            mstrProductType = sysLU(6, CInt(dtDA06PROD.Rows(0).Item("ProdType").ToString), "SN")
+            mstrProductType = sysLU(CIllus.eLookupDescription.LookupProdType, CInt(dtDA06PROD.Rows(0).Item("ProdType").ToString), "SN")
             genuReportType = CInt(dtDA06PROD.Rows(0).Item("ReportType").ToString)
             genuReportTypeCP = CInt(dtDA06PROD.Rows(0).Item("ReportTypeCP").ToString)
 
@@ -498,14 +498,14 @@ Module modClient
                 If CInt(rowValue(0).Item("CeaseDefn")) = 6 Then
                     fintGPeriod = gintAgeAtMaturity - gintIssueAge
                 ElseIf CInt(rowValue(0).Item("CeaseDefn")) = 0 Then
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(CInt(rowValue(0).Item("CeaseValue")) - pintAge, 0)
                     Else
                         fintGPeriod = MAX(CInt(rowValue(0).Item("CeaseValue")), 0)
                     End If
                 Else
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(fintGPeriod - pintAge, 0)
                     End If
                 End If
@@ -529,13 +529,13 @@ Module modClient
 
             ' Death benefit
             Select Case CInt(rowValue(0).Item("ValueVariation"))
-                Case 1
+                Case CIllus.eTableType.TableAgeDur
                     ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl05DB", "Age " & pintAge, "Dur", 1, psngDB, 1, fintGPeriod, pintProdId, pintSubCode)
-                Case 0
+                Case CIllus.eTableType.TableConstant
                     For lintPremPeriod = 1 To fintGPeriod
                         psngDB(lintPremPeriod) = CSng(rowValue(0).Item("ConstantValue"))
                     Next
-                Case 6
+                Case CIllus.eTableType.TableNone
                     For lintPremPeriod = 1 To fintGPeriod
                         psngDB(lintPremPeriod) = 0
                     Next
@@ -554,7 +554,7 @@ Module modClient
             lintStartPeriod = 1
             fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
             gintPremiumCease = fintGPeriod
-            If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+            If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                 fintGPeriod = MAX(fintGPeriod - pintAge, 0)
                 gintPremiumCease = fintGPeriod
             End If
@@ -596,7 +596,7 @@ Module modClient
                 If rowValue.Length > 0 Then
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
                     gintPremiumCease = MAX(gintPremiumCease, fintGPeriod)
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(fintGPeriod - pintAge, 0)
                         gintPremiumCease = fintGPeriod
                     End If
@@ -611,7 +611,7 @@ Module modClient
                 rowValue = dtDA06PROD.Select("[ValueID]=5")
                 If rowValue.Length > 0 Then
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
                     End If
                     lintStartPeriod = 1
@@ -627,7 +627,7 @@ Module modClient
                 rowValue = dtDA06PROD.Select("[ValueID]=4")
                 If rowValue.Length > 0 Then
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
                     End If
                     fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
@@ -642,7 +642,7 @@ Module modClient
                 If rowValue.Length > 0 Then
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
 
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
                     End If
                     fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
@@ -665,7 +665,7 @@ Module modClient
                 rowValue = dtDA06PROD.Select("[ValueID]=7")
                 If rowValue.Length > 0 Then
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                         fintGPeriod = MAX(fintGPeriod - pintAge - 1, 0)
                     End If
                     fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
@@ -680,7 +680,7 @@ Module modClient
                 rowValue = dtDA06PROD.Select("[ValueID]=11")
                 If rowValue.Length > 0 Then
                     fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                    If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                    If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                     End If
                     fintGPeriod = MIN(gintPremiumCease, fintGPeriod)
                     lintStartPeriod = 1
@@ -698,39 +698,39 @@ Module modClient
             rowValue = dtDA06PROD.Select("[ValueID]=10")
             If rowValue.Length > 0 Then
                 fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                     fintGPeriod = MAX(fintGPeriod - pintAge, 0)
                 End If
 
 
-                If (pintProdId = 19 Or pintProdId = 20) And genuState = CIllus.eStates.StatePennsylvania Then
+                If (pintProdId = CClient.eProdID.ProdIDMGradedBenefit Or pintProdId = CClient.eProdID.ProdIDFGradedBenefit) And genuState = CIllus.eStates.StatePennsylvania Then
                     lintSubCode = pintSubCode
                     pintSubCode = genuState
-                ElseIf pintProdId <= 8 Or pintProdId = 19 Or pintProdId = 20 Or pintProdId = 25 Or pintProdId = 26 Then
+                ElseIf pintProdId <= CClient.eProdID.ProdIDFFinalExp Or pintProdId = CClient.eProdID.ProdIDMGradedBenefit Or pintProdId = CClient.eProdID.ProdIDFGradedBenefit Or pintProdId = CClient.eProdID.ProdIDMSinglePremWL Or pintProdId = CClient.eProdID.ProdIDFSinglePremWL Then
                     lintSubCode = pintSubCode
                     pintSubCode = pintTobacco
                 End If
 
                 Select Case CInt(rowValue(0).Item("ValueVariation"))
-                    Case 1
+                    Case CIllus.eTableType.TableAgeDur
                         ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl04GCV", "Age " & pintAge, "Dur", 1, pasngCV, 1, fintGPeriod, pintProdId, pintSubCode)
                         'Change permanently if necessary
                         If pasngCV(fintGPeriod - 1) > 0 And pasngCV(fintGPeriod) = 0 Then
                             pasngCV(fintGPeriod) = 1000
                         End If
 
-                    Case 2
+                    Case CIllus.eTableType.TableAttainedAge
                         ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl04GCV_AA", "G" & pintGender & "T" & pintTobacco, "Age", 1, pasngCV, pintAge + 1, pintAge + fintGPeriod, pintProdId, pintSubCode)
                         'Change permanently if necessary
                         If pasngCV(fintGPeriod - 1) > 0 And pasngCV(fintGPeriod) = 0 Then
                             pasngCV(fintGPeriod) = 1000
                         End If
 
-                    Case 0
+                    Case CIllus.eTableType.TableConstant
                         For lintPremPeriod = 1 To fintGPeriod
                             pasngCV(lintPremPeriod) = CSng(rowValue(0).Item("ConstantValue"))
                         Next
-                    Case 6
+                    Case CIllus.eTableType.TableNone
                         For lintPremPeriod = 1 To fintGPeriod
                             pasngCV(lintPremPeriod) = 0
                         Next
@@ -759,21 +759,21 @@ Module modClient
             rowValue = dtDA06PROD.Select("[ValueID]=9")
             If rowValue.Length > 0 Then
                 fintGPeriod = CInt(rowValue(0).Item("CeaseValue"))
-                If CInt(rowValue(0).Item("CeaseUnits")) = 1 Then
+                If CInt(rowValue(0).Item("CeaseUnits")) = CIllus.eTableUnitDefinition.UnitAge Then
                     fintGPeriod = MAX(fintGPeriod - pintAge, 0)
                 End If
 
-                If pintProdId <= 8 Or pintProdId = 19 Or pintProdId = 20 Then
+                If pintProdId <= CClient.eProdID.ProdIDFFinalExp Or pintProdId = CClient.eProdID.ProdIDMGradedBenefit Or pintProdId = CClient.eProdID.ProdIDFGradedBenefit Then
                     lintSubCode = pintSubCode
                     pintSubCode = pintTobacco
                 End If
 
                 Select Case CInt(rowValue(0).Item("ValueVariation"))
-                    Case 1
+                    Case CIllus.eTableType.TableAgeDur
                         ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl02Divs", "Age " & pintAge, "Dur", 1, pasngDiv, 1, fintGPeriod, pintProdId, 2)
-                    Case 2
+                    Case CIllus.eTableType.TableAttainedAge
                         ReadAgeDur(CInt(rowValue(0).Item("ValueVariation")), "tbl02Divs_AA", "G" & pintGender & "T" & pintTobacco, "Age", 1, pasngDiv, pintAge + 1, pintAge + fintGPeriod, pintProdId, pintSubCode)
-                    Case 0
+                    Case CIllus.eTableType.TableConstant
                         For lintPremPeriod = 1 To fintGPeriod
                             pasngDiv(lintPremPeriod) = CSng(rowValue(0).Item("ConstantValue"))
                         Next
@@ -838,7 +838,7 @@ Module modClient
 
                         'Are we going in face amount or back into units which is total premium
 
-                        If gintAmountChoice = 0 Then
+                        If gintAmountChoice = CIllus.ePremiumFace.pfGivenFace Then
 
 
                             'find premium reduction from first year billed or deducted premium
@@ -847,7 +847,7 @@ Module modClient
 
                             gadblTotalDB(lintPremPeriod) = gdblAmountGiven
                             gdblAmountSolved = gadblBasePrem(lintPremPeriod)
-                        ElseIf gintAmountChoice = 1 Then
+                        ElseIf gintAmountChoice = CIllus.ePremiumFace.pfGivenPremium Then
 
                             gadblTotalDB(lintPremPeriod) = RoundFn(modClient.PremiumBanding(genuProdID, gintSubCode, pasngPrem(lintPremPeriod), False, gdblAmountGiven, msngModeFactor, msngPolFee, sngReduction), 2)
                             gadblBasePrem(lintPremPeriod) = gdblAmountGiven
@@ -1318,7 +1318,7 @@ Not_Next_Row:
 
         If UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportTrad Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportSPWL Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportTerm Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportGradedBenefit Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportFE Then
 
-            strCaseFactor = sysLU(15, CInt(genuReportType), "SN")
+            strCaseFactor = sysLU(CIllus.eLookupDescription.LookupReportType, CInt(genuReportType), "SN")
 
             strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET tbl08Summary" + strCaseFactor & ".Year_5 = 'N/A'" + vbCrLf
 
@@ -1750,7 +1750,7 @@ Print_total_not_needed:
 
         pintSubCode = 0
 
-        If CInt(dtUI.Rows(0).Item("ProductType").ToString) = 1 Then
+        If CInt(dtUI.Rows(0).Item("ProductType").ToString) = CIllus.eProductType.ProductTraditional Then
 
             If CInt(dtUI.Rows(0).Item("ProductIndex").ToString) = 0 Then
                 If pintGender = CIllus.eGenderConstants.GenderMale Then
@@ -1790,7 +1790,7 @@ Print_total_not_needed:
                 End If
             End If
 
-        ElseIf CInt(dtUI.Rows(0).Item("ProductType").ToString) = 2 Then
+        ElseIf CInt(dtUI.Rows(0).Item("ProductType").ToString) = CIllus.eProductType.ProductTerm Then
 
             If CInt(dtUI.Rows(0).Item("ProductIndex").ToString) = 0 Then
                 If pintGender = CIllus.eGenderConstants.GenderMale Then
@@ -1855,7 +1855,7 @@ Print_total_not_needed:
             ElseIf CInt(dtUI.Rows(0).Item("ProductIndex").ToString) = 8 Then
                 pintProdId = CClient.eProdID.ProdIDTermTo25
             End If
-        ElseIf CInt(dtUI.Rows(0).Item("ProductType").ToString) = 3 Then
+        ElseIf CInt(dtUI.Rows(0).Item("ProductType").ToString) = CIllus.eProductType.ProductAnnuity Then
 
             If CInt(dtUI.Rows(0).Item("ProductIndex").ToString) = 0 Then
                 pintProdId = CClient.eProdID.ProdIDSinglePremAnnuity

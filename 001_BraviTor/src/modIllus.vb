@@ -281,7 +281,7 @@ Module modIllus
 
         Data = New Database
 
-        objTmpRecordSet = Data.GetDataTable(strSQL, 0)
+        objTmpRecordSet = Data.GetDataTable(strSQL, Database.DBType.Main)
 
         If objTmpRecordSet.Rows.Count > 0 Then
 
@@ -719,7 +719,7 @@ ErrorChk:
             Dim db As Database
 
             db = New Database
-            dtLookUp = db.GetDataTable("Select * from tbl00Lookup", 0)
+            dtLookUp = db.GetDataTable("Select * from tbl00Lookup", Database.DBType.Main)
 
         End If
 

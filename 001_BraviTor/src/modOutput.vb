@@ -7,7 +7,7 @@ Imports DrareTra
 ''' Fills the report variables for one illustration case and merges them into the report page
 ''' tables. MapVariablesOutput must run before UpdateLookupValues, because it loads the globals and
 ''' sets mintTotalPages, which sizes the variable array. Each page fills slots 0 to 30, which stand
-''' for VarIDs 100 to 130. Chr(165) has two jobs here: in a slot it means "leave this VarID alone",
+''' for VarIDs 100 to 130. Chr(CharTemp) (165) has two jobs here: in a slot it means "leave this VarID alone",
 ''' and in a template it marks where a VarID starts and ends.
 ''' </summary>
 Module modOutput
@@ -89,10 +89,10 @@ Module modOutput
             ' face amount (choice 0). Otherwise it is the gross premium (choice 1).
             If CBool(dt1.Rows(0).Item("AmountDefined").ToString) Then
                 gdblAmountGiven = CDbl(dt1.Rows(0).Item("FaceAmount").ToString)
-                gintAmountChoice = 0
+                gintAmountChoice = CIllus.ePremiumFace.pfGivenFace
             Else
                 gdblAmountGiven = CDbl(dt1.Rows(0).Item("GrossPremium").ToString)
-                gintAmountChoice = 1
+                gintAmountChoice = CIllus.ePremiumFace.pfGivenPremium
             End If
             gintIssueAge = CInt(dt1.Rows(0).Item("IssueAge").ToString)
             gsngMembershipDues = CSng(dt1.Rows(0).Item("MembershipDues").ToString)
@@ -165,7 +165,7 @@ Module modOutput
                 If Not IsDBNull(dts02.Rows(0).Item("City").ToString) Or Not IsDBNull(dts02.Rows(0).Item("State").ToString) Or Not IsDBNull(dts02.Rows(0).Item("Zip").ToString) Then
                     ' A null State finds no table 10 entry and leaves the state empty. The line
                     ' always reads "City, state, Zip".
-                    gastrAddress(intCount) = dts02.Rows(0).Item("City").ToString & ", " & sysLU(10, CInt(GetEnteredValue(dts02.Rows(0).Item("State"), 0)), "SN") & ", " & dts02.Rows(0).Item("Zip").ToString
+                    gastrAddress(intCount) = dts02.Rows(0).Item("City").ToString & ", " & sysLU(CIllus.eLookupDescription.LookupState, CInt(GetEnteredValue(dts02.Rows(0).Item("State"), 0)), "SN") & ", " & dts02.Rows(0).Item("Zip").ToString
 
                     If gastrAddress(intCount) = "" Then
                         gastrAddress(intCount) = " "
@@ -203,7 +203,7 @@ Module modOutput
     '**********************************************************
     Public Sub UpdateLookupValues(ByVal pintFirstPage As Short, ByRef pintLastPage As Short)
         ' Fills the variables for each page from 0 to pintLastPage, writes every slot not marked
-        ' Chr(165) into tbl08rptLookup, and then merges the page table. Only pages from
+        ' Chr(CharTemp) into tbl08rptLookup, and then merges the page table. Only pages from
         ' pintFirstPage on are filled and written.
         Dim oDB As New Database
         Dim udtReportName As CIllus.eReportNameBase
@@ -252,7 +252,7 @@ Module modOutput
             Else
                 ' Page IDs above 6 are rider pages. Page ID 7 is rider 1, page ID 8 is rider 2,
                 ' and so on.
-                udtReportName = CType(7, CIllus.eReportNameBase)
+                udtReportName = CIllus.eReportNameBase.ReportAWL
                 udtRider = CType(intPageID - 6, CIllus.eRider)
                 strPageID = "0" & CStr(udtRider)
             End If
@@ -268,7 +268,7 @@ Module modOutput
                     ' the pages that follow.
                     strSQL = "Select * from tbl08rptLookup where " & strLUCriteria
                     dtbReportNames = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
-                    strLookupReportType = sysLU(15, intReportType, "SN")
+                    strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, intReportType, "SN")
                     If intPageID >= pintFirstPage Then
                         Page0Var(intPageNum, strVariables, intMaxIndex, CIllus_definst.genuReportTypeCP)
                     Else
@@ -281,7 +281,7 @@ Module modOutput
                     strSQL = "Select * from tbl08rptLookup where " & strLUCriteria
                     dtbReportNames = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
                     intReportType = CShort(genuReportType)
-                    strLookupReportType = sysLU(15, intReportType, "SN")
+                    strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, intReportType, "SN")
                     If intPageID >= pintFirstPage Then
                         strRiders = CClient_definst.BuildRiderText(gblnAdb, gblnWaiver, gblnPayor, gblnGIPO, gblnTermRider)
                         Page1Var(intPageNum, strVariables, intMaxIndex, strRiders, CIllus_definst.genuReportType)
@@ -329,13 +329,13 @@ Module modOutput
                         ' Every rider page uses report type 5. Only the ADB branch sets it, so the
                         ' waiver, GIPO, payor and term rider pages depend on this branch having
                         ' run first, even when ADB is not selected.
-                        strLUCriteria = "ReportType = " & CStr(5)
+                        strLUCriteria = "ReportType = " & CStr(CIllus.eReportType.ReportRider)
 
                         strSQL = "Select * from tbl08rptLookup where " & strLUCriteria
                         dtbReportNames = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
 
-                        intReportType = 5
-                        strLookupReportType = sysLU(15, intReportType, "SN")
+                        intReportType = CIllus.eReportType.ReportRider
+                        strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, intReportType, "SN")
 
                         If intPageID >= pintFirstPage And gblnAdb Then
                             ' A rider page number is used only when the rider is selected. It is
@@ -397,18 +397,18 @@ Module modOutput
                     End If
             End Select
 
-            ' VarID 100 maps to slot 0 and VarID 130 to slot 30. A slot holding Chr(165) is
+            ' VarID 100 maps to slot 0 and VarID 130 to slot 30. A slot holding Chr(CharTemp) is
             ' skipped, so that lookup row keeps its stored Value.
             For intVarCnt = 100 To intMaxIndex
-                If strVariables(intPageNum, intVarCnt - 100) = Chr(165) Then
+                If strVariables(intPageNum, intVarCnt - 100) = Chr(CharTemp) Then
                 Else
                     LookupVar(dtbReportNames, intVarCnt, intReportNum, strVariables(intPageNum, intVarCnt - 100), strLUCriteria, oDB)
                 End If
             Next intVarCnt
 
             strTableName = "tbl08Page" & strPageID & strLookupReportType
-            ' CInt("03") gives 3. UpdateTable treats 165 as the template marker byte.
-            UpdateTable(strTableName, 165, "tbl08rptLookup", intReportType, CInt(strPageID), oDB)
+            ' CInt("03") gives 3. UpdateTable treats CharTemp as the template marker byte.
+            UpdateTable(strTableName, CharTemp, "tbl08rptLookup", intReportType, CInt(strPageID), oDB)
 
         Next intPageID
 
@@ -447,7 +447,7 @@ Module modOutput
         ' sees the new values. Keep the UpdateTable call after the variable loop.
         dtLookup = pcnConnect.GetDataTable(sSQL, Database.DBType.DBRPTLU)
 
-        ' Chr(165) is the marker, passed as 165 by UpdateLookupValues. Text between two markers is
+        ' Chr(CharTemp) is the marker, passed as CharTemp by UpdateLookupValues. Text between two markers is
         ' a VarID, and the pair is replaced by that VarID's Value. For example, "Age <165>105<165>
         ' years" becomes "Age " followed by the Value of VarID 105, then " years". The same
         ' character marks unused slots in the variable array, so it can never be sent as a real
@@ -587,9 +587,9 @@ NextColumn:
         End If
 
         ' Starting one past the last filled VarID, the remaining slots up to VarID 130 are marked
-        ' Chr(165) so the caller skips them. Every Page routine ends this way.
+        ' Chr(CharTemp) so the caller skips them. Every Page routine ends this way.
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
 
     End Sub
@@ -618,7 +618,7 @@ NextColumn:
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gstrLocatedAt, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
             intVarNum = intVarNum + 1
@@ -727,7 +727,7 @@ NextColumn:
             pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
             If penuReportType = CIllus.eReportType.ReportFS Or penuReportType = CIllus.eReportType.ReportT25 Then
                 intVarNum = intVarNum + 1
 
@@ -738,7 +738,7 @@ NextColumn:
             pstrValue(pintPage, intVarNum - 100) = Format(Now(), "")
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
             intVarNum = intVarNum + 1
 
             pstrValue(pintPage, intVarNum - 100) = Format(gadblTotalPrem(1), "")
@@ -760,7 +760,7 @@ NextColumn:
                 intVarNum = intVarNum + 1
                 pstrValue(pintPage, intVarNum - 100) = gintSubCode * 1000
                 intVarNum = intVarNum + 1
-                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
                 intVarNum = intVarNum + 1
                 ' Age at the last duration is the last duration plus the issue age. For example,
                 ' 20 + 45 gives 65.
@@ -787,7 +787,7 @@ NextColumn:
                 If penuReportType <> CIllus.eReportType.ReportGradedBenefit Then
                     intVarNum = intVarNum + 1
 
-                    pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+                    pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
                 End If
             End If
 
@@ -797,14 +797,14 @@ NextColumn:
 
             ' VarID 101 is not written for these reports, so its lookup row keeps its stored
             ' Value.
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
             intVarNum = intVarNum + 1
 
             pstrValue(pintPage, intVarNum - 100) = gstrInsuredName
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
             intVarNum = intVarNum + 1
 
 
@@ -816,9 +816,9 @@ NextColumn:
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(Now(), "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
             intVarNum = intVarNum + 1
 
             pstrValue(pintPage, intVarNum - 100) = Format(gadblTotalPrem(1), "")
@@ -879,7 +879,7 @@ NextColumn:
         End If
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
 
     End Sub
@@ -909,13 +909,13 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(pintPage, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gsngADBUnits, "")
@@ -928,7 +928,7 @@ NextColumn:
 
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
 
     End Sub
@@ -965,25 +965,25 @@ NextColumn:
         If pintReportType = CIllus.eReportType.ReportTerm Then
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(8, 1, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupUnderwriting, mcenuUnderwriting, "LN"), "")
         Else
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
         End If
 
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
         intVarNum = intVarNum + 1
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
         intVarNum = intVarNum + 1
         ' For term reports this slot repeats the tobacco text. Other types show the dividend
         ' option here.
         If pintReportType = CIllus.eReportType.ReportTerm Then
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
         Else
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(5, gintDivOption, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupDivOption, gintDivOption, "LN"), "")
         End If
         intVarNum = intVarNum + 1
         pstrValue(pintPage, intVarNum - 100) = Format(gadblBasePrem(1), "")
@@ -998,7 +998,7 @@ NextColumn:
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gsngDivAccumRate, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
         ElseIf pintReportType = CIllus.eReportType.ReportTerm Then
             intVarNum = intVarNum + 1
 
@@ -1018,7 +1018,7 @@ NextColumn:
         End If
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
     End Sub
 
@@ -1048,13 +1048,13 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(pintPage, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gadblGIPOPrem(1), "")
@@ -1063,7 +1063,7 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(mintTotalPages, "")
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
     End Sub
     '**********************************************************
@@ -1091,13 +1091,13 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(pintPage, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gadblWPPrem(1), "")
@@ -1106,7 +1106,7 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(mintTotalPages, "")
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
     End Sub
 
@@ -1136,13 +1136,13 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(pintPage, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = Format(gadblPayorPrem(1), "")
@@ -1154,7 +1154,7 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(gintPayorAge, "")
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
     End Sub
 
@@ -1184,10 +1184,10 @@ NextColumn:
         pstrValue(pintPage, intVarNum - 100) = Format(pintPage, "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
         intVarNum = intVarNum + 1
 
-        pstrValue(pintPage, intVarNum - 100) = Chr(165)
+        pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         intVarNum = intVarNum + 1
 
         pstrValue(pintPage, intVarNum - 100) = CStr(gintTermTo25Units)
@@ -1204,10 +1204,10 @@ NextColumn:
         intVarNum = intVarNum + 1
 
         ' This uses the same table 14 entry as the term rider column title on the premium page.
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(14, 5, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupRider, CIllus.eRider.RiderTermTo25, "LN"), "")
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
     End Sub
     '**********************************************************
@@ -1225,13 +1225,13 @@ NextColumn:
         intVarNum = 100
         If pintReportType = CIllus.eReportType.ReportTrad Or pintReportType = CIllus.eReportType.ReportGradedBenefit Or pintReportType = CIllus.eReportType.ReportFE Or pintReportType = CIllus.eReportType.ReportSPWL Then
 
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
 
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(mintTotalPages, "")
@@ -1246,13 +1246,13 @@ NextColumn:
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(pintPage, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(5, gintDivOption, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupDivOption, gintDivOption, "LN"), "")
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gadblBasePrem(1), "")
             intVarNum = intVarNum + 1
@@ -1260,7 +1260,7 @@ NextColumn:
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(mintTotalPages, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
             If pintReportType = CIllus.eReportType.ReportGradedBenefit Then
                 intVarNum = intVarNum + 1
                 If genuState = CIllus.eStates.StateNewJersey Or genuState = CIllus.eStates.StateNewHampshire Then
@@ -1286,13 +1286,13 @@ NextColumn:
             pstrValue(pintPage, intVarNum - 100) = CStr(pintPage)
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(8, 1, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupUnderwriting, mcenuUnderwriting, "LN"), "")
             intVarNum = intVarNum + 1
 
             pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
             intVarNum = intVarNum + 1
 
             pstrValue(pintPage, intVarNum - 100) = Format(gadblBasePrem(1), "")
@@ -1311,14 +1311,14 @@ NextColumn:
             pstrValue(pintPage, intVarNum - 100) = Format(gintPremiumCease + gintIssueAge, "")
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
         End If
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
     End Sub
 
@@ -1359,13 +1359,13 @@ NextColumn:
         Else
 
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(8, 1, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupUnderwriting, mcenuUnderwriting, "LN"), "")
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
             intVarNum = intVarNum + 1
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(9, gintTobacco, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupTobacco, gintTobacco, "LN"), "")
             intVarNum = intVarNum + 1
             pstrValue(pintPage, intVarNum - 100) = Format(gadblBasePrem(1), "")
             intVarNum = intVarNum + 1
@@ -1377,7 +1377,7 @@ NextColumn:
         End If
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
 
     End Sub
@@ -1410,7 +1410,7 @@ NextColumn:
         If gblnAdb Then '1st Column
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(14, 1, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupRider, CIllus.eRider.RiderADB, "LN"), "")
 
         Else
             n = n + 1
@@ -1418,7 +1418,7 @@ NextColumn:
         If gblnWaiver Then '2nd Column
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(14, 2, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupRider, CIllus.eRider.RiderWP, "LN"), "")
 
         Else
             n = n + 1
@@ -1431,10 +1431,10 @@ NextColumn:
         If gblnPayor Or gblnTermRider Then '3rd Column
             intVarNum = intVarNum + 1
             If gblnPayor Then
-                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(14, 4, "LN"), "")
+                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupRider, CIllus.eRider.RiderPayor, "LN"), "")
 
             Else
-                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(14, 5, "LN"), "")
+                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupRider, CIllus.eRider.RiderTermTo25, "LN"), "")
             End If
         ElseIf pintReportType = CIllus.eReportType.ReportTrad _
         Or pintReportType = CIllus.eReportType.ReportGradedBenefit _
@@ -1445,7 +1445,7 @@ NextColumn:
         If gblnGIPO Then '4th Column
             intVarNum = intVarNum + 1
 
-            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(14, 3, "LN"), "")
+            pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupRider, CIllus.eRider.RiderGIPO, "LN"), "")
 
         Else
             n = n + 1
@@ -1465,7 +1465,7 @@ NextColumn:
 
         pstrValue(pintPage, intVarNum - 100) = "Membership Dues"
         intVarNum = intVarNum + 1
-        pstrValue(pintPage, intVarNum - 100) = Chr(165) 'Diamond 
+        pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp) 'Diamond 
 
         intVarNum = intVarNum + 1
         pstrValue(pintPage, intVarNum - 100) = Format(gadblBasePrem(1), "")
@@ -1524,16 +1524,16 @@ NextColumn:
         intVarNum = intVarNum + 1
         pstrValue(pintPage, intVarNum - 100) = Format(mintTotalPages, "")
         intVarNum = intVarNum + 1
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
         intVarNum = intVarNum + 1
         pstrValue(pintPage, intVarNum - 100) = Format(gadblTotalDB(1), "")
         intVarNum = intVarNum + 1
         pstrValue(pintPage, intVarNum - 100) = Format(gintIssueAge, "")
         intVarNum = intVarNum + 1
-        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(7, gintGender, "LN"), "")
+        pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupGender, gintGender, "LN"), "")
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
 
     End Sub
@@ -1608,7 +1608,7 @@ NextColumn:
             If penuReportType = CIllus.eReportType.ReportFS Or penuReportType = CIllus.eReportType.ReportT25 Then
                 If penuReportType = CIllus.eReportType.ReportFS Or penuReportType = CIllus.eReportType.ReportT25 Then
                     intVarNum = intVarNum + 1
-                    pstrValue(pintPage, intVarNum - 100) = Chr(165) 'Diamond 
+                    pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp) 'Diamond 
                 End If
                 intVarNum = intVarNum + 1
                 pstrValue(pintPage, intVarNum - 100) = Format(gadblBasePrem(1), "")
@@ -1634,7 +1634,7 @@ NextColumn:
                     pstrValue(pintPage, intVarNum - 100) = " "
                 End If
                 intVarNum = intVarNum + 1
-                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(11, gintMode, "LN"), "")
+                pstrValue(pintPage, intVarNum - 100) = Format(sysLU(CIllus.eLookupDescription.LookupMode, gintMode, "LN"), "")
                 If penuReportType <> CIllus.eReportType.ReportFE And penuReportType <> CIllus.eReportType.ReportGradedBenefit Then
                     intVarNum = intVarNum + 1
                     pstrValue(pintPage, intVarNum - 100) = Format(gstrFormNumber, "")
@@ -1660,7 +1660,7 @@ NextColumn:
         End If
 
         For intVarNum = intVarNum + 1 To pintMaxIndex
-            pstrValue(pintPage, intVarNum - 100) = Chr(165)
+            pstrValue(pintPage, intVarNum - 100) = Chr(CharTemp)
         Next intVarNum
 
     End Sub
