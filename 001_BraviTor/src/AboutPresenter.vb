@@ -17,7 +17,7 @@ Public Class AboutPresenter
 #Region "Methods"
 
     Public Sub Initialize()
-        view.Version = "Version " & My.Application.Info.Version.ToString().ToString
+        view.Version = "Version " & My.Application.Info.Version.ToString()
         ' The title is read back from the view, so the view must supply ApplicationTitle before
         ' Initialize runs.
         view.Title = view.ApplicationTitle

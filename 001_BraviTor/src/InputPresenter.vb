@@ -73,7 +73,6 @@ Public Class InputPresenter
         Try
             LoadComboBoxes()
 
-            Dim connection As DrareTra.Database = New DrareTra.Database()
             inputTable = connection.GetDataTable("SELECT * FROM tbl01UI", DBType.Access)
             Dim systemTable As DataTable = connection.GetDataTable("SELECT * FROM tbl02System", DBType.Access)
 
@@ -163,19 +162,19 @@ Public Class InputPresenter
 
 
             ' Check to make sure that the tobacco, dividend option, state are valid;
-            If view.TobaccoDDLEnabled AndAlso view.Tobacco = CShort(-1) Then
+            If view.TobaccoDDLEnabled AndAlso view.Tobacco = -1 Then
                 view.DisplayErrorMessage("Please enter in the tobacco.")
                 view.TobaccoSetFocus()
                 Return succeeded
             End If
 
-            If view.DivOptionDDLEnabled AndAlso view.DivOption = CShort(-1) Then
+            If view.DivOptionDDLEnabled AndAlso view.DivOption = -1 Then
                 view.DisplayErrorMessage("Please enter in the dividend option.")
                 view.DivOptionSetFocus()
                 Return succeeded
             End If
 
-            If view.StateDDLEnabled AndAlso view.StateCode = CShort(-1) Then
+            If view.StateDDLEnabled AndAlso view.StateCode = -1 Then
                 view.DisplayErrorMessage("Please enter in the state code.")
                 view.StateCodeSetFocus()
                 Return succeeded
@@ -188,14 +187,14 @@ Public Class InputPresenter
             End If
 
             ' Check to make sure that the initial premioum is less than $25 if it is non-zero;
-            If view.ModalPremTextBoxEnabled AndAlso view.ModalPremium <> CDbl(0) AndAlso view.ModalPremium < 25 Then
+            If view.ModalPremTextBoxEnabled AndAlso view.ModalPremium <> 0 AndAlso view.ModalPremium < 25 Then
                 view.DisplayErrorMessage("You can't enter in a nonzero renewal premium of less than $25.")
                 view.ModalPremiumSetFocus()
                 Return succeeded
             End If
 
             ' Check to make sure that that the face amount is not set to -1;
-            If view.ShowFaceAmount AndAlso view.FaceAmount = CDbl(-1) Then
+            If view.ShowFaceAmount AndAlso view.FaceAmount = -1 Then
                 view.DisplayErrorMessage("You must enter in a face amount.")
                 view.FaceAmountSetFocus()
                 Return succeeded
@@ -269,10 +268,10 @@ Public Class InputPresenter
 
                 ' Create the portion of the select string that reflects the tobacco.
 
-                If (tobacco = CShort(-1)) Then
+                If (tobacco = -1) Then
                     tobaccoStr = "((Tobacco)<>'99')"
                 Else
-                    If (tobacco <> CShort(1)) Then
+                    If (tobacco <> 1) Then
                         tobaccoStr = "(((Tobacco)='23') OR ((Tobacco)='" & tobacco & "'))"
                     Else
                         tobaccoStr = "((Tobacco)='1')"
@@ -436,7 +435,7 @@ Public Class InputPresenter
                     '
                     If rider = CIllus.eRider.RiderADB Then
                         If view.RiderChecked(RiderIndexConstants.indADB) = True Then
-                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=" & CIllus.eRider.RiderADB & ") AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
+                            selectStr = "((PlanID)=" & productIndex & ") AND ((Rider)=" & CIllus.eRider.RiderADB & ") AND ((MaxIssAge)>=" & issueAge & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 If Val(view.ADBAmount) > CInt(faceTable(0)("MaxFaceAmount").ToString) Then
@@ -465,7 +464,7 @@ Public Class InputPresenter
                         End If
                     ElseIf rider = CIllus.eRider.RiderGIPO Then
                         If view.RiderChecked(RiderIndexConstants.indGIPO) = True Then
-                            selectStr = "((PlanID)=" & CInt(productIndex) & ") AND ((Rider)=" & CIllus.eRider.RiderGIPO & ") AND ((MaxIssAge)>=" & CInt(issueAge) & ")"
+                            selectStr = "((PlanID)=" & productIndex & ") AND ((Rider)=" & CIllus.eRider.RiderGIPO & ") AND ((MaxIssAge)>=" & issueAge & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 ' The GIPO face is capped the same way: it is the base amount
@@ -666,7 +665,7 @@ LoopBottom:
 
             ' Make sure that the term rider is > 0 if required;
             If view.RiderChecked(RiderIndexConstants.indTermChildren) Then
-                If Val(view.UnitsDDL.ToString) <= 0 Then
+                If view.UnitsDDL <= 0 Then
                     view.DisplayErrorMessage("You need to select the term rider units.")
                     Return succeeded
                 End If
@@ -934,7 +933,7 @@ LoopBottom:
         If genuProductType = CIllus.eProductType.ProductAnnuity Then
             view.DuesTextBoxeEnabled = False
             view.DuesLabelEnabled = False
-            view.MembershipDues = CStr(0)
+            view.MembershipDues = "0"
 
             view.IssueDateTextBoxEnabled = False
 
@@ -965,8 +964,8 @@ LoopBottom:
             view.ModalPremLabelEnabled = True
             view.ModalPremTextBoxEnabled = True
 
-            view.ADBAmount = CStr(0)
-            view.AccumulationRate = CStr(0)
+            view.ADBAmount = "0"
+            view.AccumulationRate = "0"
         Else
             view.DuesTextBoxeEnabled = True
             view.DuesLabelEnabled = True
@@ -976,7 +975,7 @@ LoopBottom:
             view.IssueDateTextBoxEnabled = False
             view.IssueDate = String.Empty
 
-            view.Renewal = CStr(0)
+            view.Renewal = "0"
             view.RenewalTextEnabled = False
 
             view.RiderRootEnable = True
@@ -1015,7 +1014,7 @@ LoopBottom:
         ' Disable this selection for the SPWL plan;
         If PlanID() = CClient.ProductLookup.PrLSPWL Then
             view.AssessmentDDLEnabled = False
-            view.Assessment = CStr(1)
+            view.Assessment = "1"
             view.ModeLabelEnabled = False
         Else
             view.AssessmentDDLEnabled = True
@@ -1030,7 +1029,7 @@ LoopBottom:
             ' Disable the ADB stuff.
             view.ADBLabelEnabled = False
             view.ADBTextBoxEnabled = False
-            view.ADBAmount = CStr(0)
+            view.ADBAmount = "0"
         End If
 
         ' Enable Payor Benefit;
@@ -1040,7 +1039,7 @@ LoopBottom:
         Else
             view.PayorLabelEnabled = False
             view.PayorTextBoxEnabled = False
-            view.PayorAge = CStr(0)
+            view.PayorAge = "0"
         End If
 
         ' Set the product up;
@@ -1056,8 +1055,8 @@ LoopBottom:
             view.UnitsLabelEnabled = False
             view.UnitsDDLEnabled = False
             view.UnitsTextBoxEnabled = True
-            view.NumberOfChildern = CStr(0)
-            view.UnitsText = CStr(0)
+            view.NumberOfChildern = "0"
+            view.UnitsText = "0"
         End If
     End Sub
 
@@ -1144,9 +1143,9 @@ LoopBottom:
             ' Blank dues, renewal and modal premium become 0 before validation and saving,
             ' because CDbl and CInt on an empty string would throw further down, for example
             ' at MembershipDues and CurrentCreditedRate.
-            If Trim(view.MembershipDues) = "" Then view.MembershipDues = CStr(0)
-            If Trim(view.Renewal) = "" Then view.Renewal = CStr(0)
-            If Trim(view.ModalPremium.ToString) = "" Then view.ModalPremium = CDbl(0)
+            If Trim(view.MembershipDues) = "" Then view.MembershipDues = "0"
+            If Trim(view.Renewal) = "" Then view.Renewal = "0"
+            If Trim(view.ModalPremium.ToString) = "" Then view.ModalPremium = 0
 
             ' Validation runs after the blank fields are zeroed, so UpdateEdits sees 0 rather
             ' than an empty string. Nothing is written unless every edit passes.
@@ -1907,7 +1906,6 @@ LoopBottom:
         Dim strptr2 As Short
 
         Dim ctr As Integer
-        Dim repBase As CIllus.eReportNameBase
 
         ' Determine the starting and ending page of the report;
         If pintReport = -1 Then
@@ -1933,12 +1931,6 @@ LoopBottom:
         ' Populate the illustration number.
         glngCaseID = plngID
 
-        ' *************
-        ' First pass looks at the total number of pages in the file
-        ' ************
-
-        Dim intTotalPages As Short
-        intTotalPages = mintTotalPages + 1
         Dim ridCtr As CIllus.eRider
 
         ' Loaded pages keep their page number as gintReportNumber. Skipped pages change
@@ -1967,7 +1959,6 @@ LoopBottom:
                 UpgradeSupport.CIllus_definst.gintReportNumber = CShort(ctr)
 
             Else
-                repBase = CIllus.eReportNameBase.ReportAWL
                 ' A rider page number maps back to its rider by subtracting 6. For example,
                 ' page 9 becomes rider 3, matching the 6 + RiderTag number built by the rider
                 ' menu handlers.

@@ -170,7 +170,7 @@ Public Class ReportPresenter
         Dim dt As DataTable
         dt = dbLayer.GetDataTable("SELECT * FROM tbl00VersionDoc WHERE Version = '" & My.Application.Info.Version.ToString & "'", DrareTra.Database.DBType.CaseDB)
         If dt.Rows.Count > 0 Then Return CDate(dt.Rows(0)("EffectiveDate").ToString)
-        Return CDate(Date.MinValue)
+        Return Date.MinValue
 
     End Function
 #End Region

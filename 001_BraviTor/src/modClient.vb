@@ -218,11 +218,8 @@ Module modClient
         Dim pudtSD As New SaltRecursive
 
         Dim sngTA As Single
-        Dim sngDX As Single
 
         pudtSD.dblIntRate = psngInterest
-
-        sngDX = 1
 
         ' Setsalt defaults
         pudtSD.intPremMode = CShort(pintMode)
@@ -258,7 +255,7 @@ Module modClient
         GetProductSub(gintGender, genuProdID, gintSubCode, gblnAdb, gblnWaiver, gblnPayor, gblnGIPO, gblnTermRider, gsngADBUnits, gintPayorAge, CInt(dtUI.Rows(0).Item("CaseID").ToString))
 
         gintIssueAge = CInt(dtUI.Rows(0).Item("IssueAge").ToString)
-        genuState = CInt(GetEnteredValue(dtUI.Rows(0).Item("StateCode").ToString, ""))
+        genuState = CInt(dtUI.Rows(0).Item("StateCode").ToString)
 
         If genuProductType = CIllus.eProductType.ProductAnnuity Then
             gsngCurrentAccumRate = CSng(dtUI.Rows(0).Item("CurrentRate").ToString) * 0.01
@@ -330,8 +327,8 @@ Module modClient
 
         gsngMembershipDues = CSng(dtUI.Rows(0).Item("MembershipDues").ToString)
         gstrInsuredName = dtUI.Rows(0).Item("Name").ToString
-        gstrCouncil = GetEnteredValue(dtUI.Rows(0).Item("Council").ToString, "")
-        gstrLocatedAt = GetEnteredValue(dtUI.Rows(0).Item("CouncilLocation").ToString, "")
+        gstrCouncil = dtUI.Rows(0).Item("Council").ToString
+        gstrLocatedAt = dtUI.Rows(0).Item("CouncilLocation").ToString
         glngCaseID = CLng(dtUI.Rows(0).Item("CaseID").ToString)
         glngUserID = CLng(dtUI.Rows(0).Item("UserID").ToString)
         gstrPreparedBy = dtUI.Rows(0).Item("UserID").ToString
@@ -581,7 +578,7 @@ Module modClient
                 drw = dtDA03INITPREM.Select("[Age]=" & pintAge)
                 For lintPremPeriod = lintStartPeriod To fintGPeriod
                     If drw.Length > 0 Then
-                        pasngPrem(lintPremPeriod) = CSng(GetEnteredValue(drw(0).Item(lstrFormatDB).ToString, ""))
+                        pasngPrem(lintPremPeriod) = CSng(drw(0).Item(lstrFormatDB).ToString)
                     Else
                         pasngPrem(lintPremPeriod) = 0
                         ReadInData = 0
@@ -1114,7 +1111,6 @@ Not_Next_Row:
         gintPayorAge = 0
         gintPremiumCease = 0
         gintSubCode = 0
-        gsngADBUnits = 0
         gsngADBUnits = 0
         gsngCurrentAccumRate = 0
         gsngCurrentAccumRateRenewal = 0

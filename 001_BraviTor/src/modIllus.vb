@@ -600,14 +600,8 @@ ErrorChk:
         '       i
         'delta = log(1 + i),    beta = (1 - v) / delta
 
-        Dim dblTemp1 As Double
-        Dim dlb1MinusBeta As Double
         Dim dlbUpperMRate As Double
         Dim dblDelta As Double
-
-        dblTemp1 = v(pdblIntRate)
-
-        dlb1MinusBeta = 1.0# - dblTemp1
 
         If Delta(pdblIntRate) <> 0 Then
             If pintMode >= 1 Then

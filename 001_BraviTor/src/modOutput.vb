@@ -34,7 +34,6 @@ Module modOutput
         Dim sSQL As String
         Dim dts02 As DataTable
         Dim intCount As Short
-        Dim strPreparedBy As String
         'tbl01User
         sSQL = "Select * from tbl01UI where [CaseID] = " & CStr(plngID)
         dt1 = oDB.GetDataTable(sSQL, Database.DBType.DBUI)
@@ -97,9 +96,9 @@ Module modOutput
             gintIssueAge = CInt(dt1.Rows(0).Item("IssueAge").ToString)
             gsngMembershipDues = CSng(dt1.Rows(0).Item("MembershipDues").ToString)
             gstrInsuredName = dt1.Rows(0).Item("Name").ToString
-            gstrCouncil = CStr(GetEnteredValue(dt1.Rows(0).Item("Council").ToString, ""))
-            gstrLocatedAt = CStr(GetEnteredValue(dt1.Rows(0).Item("CouncilLocation").ToString, ""))
-            genuState = CInt(GetEnteredValue(CInt(dt1.Rows(0).Item("StateCode").ToString), ""))
+            gstrCouncil = dt1.Rows(0).Item("Council").ToString
+            gstrLocatedAt = dt1.Rows(0).Item("CouncilLocation").ToString
+            genuState = CInt(dt1.Rows(0).Item("StateCode").ToString)
 
             glngCaseID = CInt(dt1.Rows(0).Item("CaseID").ToString)
             glngUserID = CLng(dt1.Rows(0).Item("UserID").ToString)
@@ -220,7 +219,6 @@ Module modOutput
         Dim strPageID As String
         Dim strRiders As String
         Dim intReportType As Short
-        Dim Page(10) As Short
 
         ' There is one row per page number and 31 slots per row, for VarIDs 100 to 130
         ' (intMaxIndex).
@@ -455,7 +453,7 @@ Module modOutput
         toBeReplaced = Chr(pbytChar)
 
         For intCol = 0 To dtTemplate.Columns.Count - 1
-            strColName = dtTemplate.Columns(intCol).ColumnName.ToString()
+            strColName = dtTemplate.Columns(intCol).ColumnName
             If LCase(Left(strColName, 3)) = "var" And Not IsDBNull(strColName) Then
                 strTemplateFieldValue = dtTemplate.Rows(0).Item(strColName).ToString
                 replacedWith = ""
@@ -606,7 +604,6 @@ NextColumn:
         ' only means something in the layout that wrote it.
         Dim strBillingMode As String
         Dim intVarNum As Short
-        Dim intArrayIndex As Short
 
         intVarNum = 100
         If penuReportType = CIllus.eReportType.ReportAnnuity Then

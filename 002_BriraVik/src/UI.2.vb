@@ -150,14 +150,12 @@ Partial Public Class UI
     End Property
     Public Property AnnuityTag(index As Integer) As Integer Implements BraviTor.IInput.AnnuityTag
         Get
-            Dim menuItem As ToolStripItem = AnnuityToolStripMenuItem.DropDownItems(index)
             ' A Tag of Nothing converts to 0. A Tag that is not numeric throws
             ' InvalidCastException.
-            Return menuItem.Tag
+            Return AnnuityToolStripMenuItem.DropDownItems(index).Tag
         End Get
         Set(ByVal value As Integer)
-            Dim menuItem As ToolStripItem = AnnuityToolStripMenuItem.DropDownItems(index)
-            menuItem.Tag = value
+            AnnuityToolStripMenuItem.DropDownItems(index).Tag = value
         End Set
     End Property
     Public ReadOnly Property ApplicationPath() As String Implements BraviTor.IInput.ApplicationPath
@@ -690,11 +688,9 @@ Partial Public Class UI
     End Property
     Public Property PreviewAllPagesChecked() As Boolean Implements BraviTor.IInput.PreviewAllPagesChecked
         Get
-            Dim printAll As ToolStripMenuItem = AllPagesToolStripMenuItem
             Return AllPagesToolStripMenuItem.Checked
         End Get
         Set(ByVal value As Boolean)
-            Dim printAllItem As ToolStripMenuItem = AllPagesToolStripMenuItem
             AllPagesToolStripMenuItem.Checked = value
         End Set
     End Property
@@ -714,13 +710,11 @@ Partial Public Class UI
     ''' </summary>
     Public Property PreviewPolicyEnabled(index As Integer) As Boolean Implements BraviTor.IInput.PreviewPolicyEnabled
         Get
-            Dim menuItem As ToolStripItem = Me.PolicyIllustrationsToolStripMenuItem.DropDownItems(index)
-            Return menuItem.Enabled
+            Return Me.PolicyIllustrationsToolStripMenuItem.DropDownItems(index).Enabled
 
         End Get
         Set(ByVal value As Boolean)
-            Dim menuItem As ToolStripItem = Me.PolicyIllustrationsToolStripMenuItem.DropDownItems(index)
-            menuItem.Enabled = value
+            Me.PolicyIllustrationsToolStripMenuItem.DropDownItems(index).Enabled = value
 
         End Set
     End Property
@@ -741,12 +735,10 @@ Partial Public Class UI
     End Property
     Public Property PreviewRiderEnabled(index As Integer) As Boolean Implements BraviTor.IInput.PreviewRiderEnabled
         Get
-            Dim menuItem As ToolStripItem = Me.RiderIllistrationsToolStripMenuItem.DropDownItems(index)
-            Return menuItem.Enabled
+            Return Me.RiderIllistrationsToolStripMenuItem.DropDownItems(index).Enabled
         End Get
         Set(ByVal value As Boolean)
-            Dim menuItem As ToolStripItem = Me.RiderIllistrationsToolStripMenuItem.DropDownItems(index)
-            menuItem.Enabled = value
+            Me.RiderIllistrationsToolStripMenuItem.DropDownItems(index).Enabled = value
         End Set
     End Property
     Public Property PreviousButtonEnabled() As Boolean Implements BraviTor.IInput.PreviousButtonEnabled
@@ -764,12 +756,10 @@ Partial Public Class UI
     ''' </summary>
     Public Property PrintAllPagesChecked() As Boolean Implements BraviTor.IInput.PrintAllPagesChecked
         Get
-            Dim menu As ToolStripMenuItem = AllPagesToolStripMenuItem1
-            Return menu.Checked
+            Return AllPagesToolStripMenuItem1.Checked
         End Get
         Set(ByVal value As Boolean)
-            Dim menu As ToolStripMenuItem = AllPagesToolStripMenuItem1
-            menu.Checked = value
+            AllPagesToolStripMenuItem1.Checked = value
         End Set
     End Property
     ''' <summary>
@@ -790,12 +780,10 @@ Partial Public Class UI
     End Property
     Public Property PrintPolicyEnabled(index As Integer) As Boolean Implements BraviTor.IInput.PrintPolicyEnabled
         Get
-            Dim menuItem As ToolStripItem = Me.PolicyIllustrationsToolStripMenuItem1.DropDownItems(index)
-            Return menuItem.Enabled
+            Return Me.PolicyIllustrationsToolStripMenuItem1.DropDownItems(index).Enabled
         End Get
         Set(ByVal value As Boolean)
-            Dim menuItem As ToolStripItem = Me.PolicyIllustrationsToolStripMenuItem1.DropDownItems(index)
-            menuItem.Enabled = value
+            Me.PolicyIllustrationsToolStripMenuItem1.DropDownItems(index).Enabled = value
         End Set
     End Property
     ''' <summary>
@@ -814,12 +802,10 @@ Partial Public Class UI
     End Property
     Public Property PrintRiderEnabled(index As Integer) As Boolean Implements BraviTor.IInput.PrintRiderEnabled
         Get
-            Dim menuItem As ToolStripItem = Me.RiderIllustrationsToolStripMenuItem.DropDownItems(index)
-            Return menuItem.Enabled
+            Return Me.RiderIllustrationsToolStripMenuItem.DropDownItems(index).Enabled
         End Get
         Set(ByVal value As Boolean)
-            Dim menuItem As ToolStripItem = Me.RiderIllustrationsToolStripMenuItem.DropDownItems(index)
-            menuItem.Enabled = value
+            Me.RiderIllustrationsToolStripMenuItem.DropDownItems(index).Enabled = value
         End Set
     End Property
     Public Property RateLabelEnabled() As Boolean Implements BraviTor.IInput.RateLabelEnabled
@@ -869,12 +855,10 @@ Partial Public Class UI
     End Property
     Public Property RiderEnabled(index As Integer) As Boolean Implements BraviTor.IInput.RiderEnabled
         Get
-            Dim menuItem As ToolStripItem = Me.RiderMenu.DropDownItems(index)
-            Return menuItem.Enabled
+            Return Me.RiderMenu.DropDownItems(index).Enabled
         End Get
         Set(ByVal value As Boolean)
-            Dim menuItem As ToolStripItem = Me.RiderMenu.DropDownItems(index)
-            menuItem.Enabled = value
+            Me.RiderMenu.DropDownItems(index).Enabled = value
         End Set
     End Property
     ''' <summary>

@@ -117,7 +117,7 @@ Public Class UserInfo
 
     Public Property CancelEnabled() As Boolean Implements BraviTor.IUserInfo.CancelEnabled
         Get
-            Return (btnCancel.Enabled)
+            Return btnCancel.Enabled
         End Get
         Set(ByVal value As Boolean)
             btnCancel.Enabled = value
@@ -157,16 +157,13 @@ Public Class UserInfo
     Public Function GetStateName() As String Implements BraviTor.IUserInfo.GetStateName
         ' Returns the list position converted to text, not the state's name. The third entry gives
         ' "2", and no selection gives "-1".
-        Return (ddlState.SelectedIndex)
+        Return ddlState.SelectedIndex
     End Function
 
     Public Function GetUserResponse(ByVal message As String, ByVal header As String) As MsgBoxResult Implements BraviTor.IUserInfo.GetUserResponse
-        Dim result As MsgBoxResult
         ' The style flags add together: an information icon with Yes and No buttons, so the result
         ' is MsgBoxResult.Yes or MsgBoxResult.No.
-        result = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.YesNo, header)
-
-        Return result
+        Return MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.YesNo, header)
     End Function
 
     Public Property LastEnabled() As Boolean Implements BraviTor.IUserInfo.LastEnabled
@@ -229,7 +226,7 @@ Public Class UserInfo
         Get
             ' Returns the "ID" column of the selected row as text, not the displayed "SN" text. It
             ' gives Nothing when no row is selected.
-            Return (ddlState.SelectedValue)
+            Return ddlState.SelectedValue
         End Get
         Set(ByVal value As String)
             ' The value must match an "ID" in the bound table to pick a row.
