@@ -132,13 +132,13 @@ Public Class InputPresenter
         Try
             Dim selectStr As String
 
-            Dim dataDisc() As DataRow
+            Dim foundRows() As DataRow
 
             Dim oneAllowed As Boolean
             Dim allowed As Boolean
             Dim firstPass As Boolean
 
-            Dim dataDisclosure As DataTable
+            Dim riderStates As DataTable
 
             Dim rider As CIllus.eRider
             Dim issueAge As Integer
@@ -222,9 +222,9 @@ Public Class InputPresenter
             genderStr = ""
             tobaccoStr = ""
 
-            Dim productIndex As Integer
+            Dim plan As Integer
 
-            productIndex = PlanID()
+            plan = PlanID()
             gender = view.Gender
 
             If view.StateDDLEnabled Then
@@ -289,7 +289,7 @@ Public Class InputPresenter
 
                 ' First check to see if the product, gender, and age are available;
                 ' Note that we are not checking the state yet.
-                searchString = "((Plan)=" & productIndex & ") AND ((Rider)=" & rider & ") AND " & _
+                searchString = "((Plan)=" & plan & ") AND ((Rider)=" & rider & ") AND " & _
                     genderStr & " AND " & tobaccoStr & " AND " & ageStr
 
                 ' editTable keeps the first match for the plan, rider, gender, tobacco and
@@ -309,7 +309,7 @@ Public Class InputPresenter
                 '   c) Otherwise, the rider is not allowed (any other answer).
                 If editTable.Length = 0 Then
 
-                    searchString = "((Plan)=" & productIndex & ") AND ((Rider)=" & rider & ")"
+                    searchString = "((Plan)=" & plan & ") AND ((Rider)=" & rider & ")"
 
                     selectStr = searchString & " AND " & genderStr & " AND " & ageStr & " AND " & tobaccoStr
                     editRiderTable = dtEdit.Select(selectStr)
@@ -341,7 +341,7 @@ Public Class InputPresenter
                     End If
 
                     ' Check the issue age only;
-                    selectStr = "((Plan)=" & productIndex & ") AND " & ageStr
+                    selectStr = "((Plan)=" & plan & ") AND " & ageStr
 
                     editTable = dtEdit.Select(selectStr)
                     If editTable.Length = 0 Then
@@ -362,12 +362,12 @@ Public Class InputPresenter
 
                     If (rider <> CIllus.eRider.Base) Then
                         ' Check for the state when the selected riider chosen;
-                        selectStr = "((Plan)=" & productIndex & ") AND ((MinIssAge)<=" & issueAge & _
+                        selectStr = "((Plan)=" & plan & ") AND ((MinIssAge)<=" & issueAge & _
                             ") AND ((MaxIssAge)>=" & issueAge & ")"
                         editRiderTable = dtEdit.Select(selectStr)
                         If editRiderTable.Length > 0 Then
                             ' Check for issue age, rider.
-                            selectStr = "((Plan)=" & productIndex & ") AND ((MinIssAge)<=" & issueAge & _
+                            selectStr = "((Plan)=" & plan & ") AND ((MinIssAge)<=" & issueAge & _
                                 ") AND ((MaxIssAge)>=" & issueAge & ") AND ((Rider)=" & rider & ")"
                             editRiderTable = dtEdit.Select(selectStr)
                             If editRiderTable.Length = 0 Then
@@ -403,16 +403,16 @@ Public Class InputPresenter
                 ' doesn't match the criteria, show error message and exit.
                 If rider = CIllus.eRider.RiderPayor Then
                     If view.RiderChecked(RiderIndexConstants.indPayor) = True Then
-                        selectStr = "((Plan)=" & productIndex & ") AND ((Rider)=6) AND " & genderStr & " AND " & tobaccoStr
-                        dataDisc = dtEdit.Select(selectStr)
+                        selectStr = "((Plan)=" & plan & ") AND ((Rider)=6) AND " & genderStr & " AND " & tobaccoStr
+                        foundRows = dtEdit.Select(selectStr)
                         ' Validate that the right payor age has been entered in.
-                        If CInt(dataDisc(0)("MaxIssAge").ToString) < CInt(Val(view.PayorAge)) Then
+                        If CInt(foundRows(0)("MaxIssAge").ToString) < CInt(Val(view.PayorAge)) Then
                             view.DisplayErrorMessage("The payor age is greater than the maximum payor age allowed.")
                             view.PayorAgeSetFocus()
                             Return succeeded
                         End If
 
-                        If CInt(dataDisc(0)("MinIssAge").ToString) > CInt(Val(view.PayorAge)) Then
+                        If CInt(foundRows(0)("MinIssAge").ToString) > CInt(Val(view.PayorAge)) Then
                             view.DisplayErrorMessage("The payor age is less than the minimum payor age allowed.")
                             view.PayorAgeSetFocus()
                             Return succeeded
@@ -435,7 +435,7 @@ Public Class InputPresenter
                     '
                     If rider = CIllus.eRider.RiderADB Then
                         If view.RiderChecked(RiderIndexConstants.indADB) = True Then
-                            selectStr = "((PlanID)=" & productIndex & ") AND ((Rider)=" & CIllus.eRider.RiderADB & ") AND ((MaxIssAge)>=" & issueAge & ")"
+                            selectStr = "((PlanID)=" & plan & ") AND ((Rider)=" & CIllus.eRider.RiderADB & ") AND ((MaxIssAge)>=" & issueAge & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 If Val(view.ADBAmount) > CInt(faceTable(0)("MaxFaceAmount").ToString) Then
@@ -464,7 +464,7 @@ Public Class InputPresenter
                         End If
                     ElseIf rider = CIllus.eRider.RiderGIPO Then
                         If view.RiderChecked(RiderIndexConstants.indGIPO) = True Then
-                            selectStr = "((PlanID)=" & productIndex & ") AND ((Rider)=" & CIllus.eRider.RiderGIPO & ") AND ((MaxIssAge)>=" & issueAge & ")"
+                            selectStr = "((PlanID)=" & plan & ") AND ((Rider)=" & CIllus.eRider.RiderGIPO & ") AND ((MaxIssAge)>=" & issueAge & ")"
                             faceTable = dtEditRiders.Select(selectStr)
                             If faceTable.Length > 0 Then
                                 ' The GIPO face is capped the same way: it is the base amount
@@ -511,16 +511,16 @@ Public Class InputPresenter
 
                 ' The state rules for this rider are read from the database on every pass. If
                 ' the rider has no rows, any state is accepted.
-                dataDisclosure = connection.GetDataTable(selectStr, DBType.Access)
+                riderStates = connection.GetDataTable(selectStr, DBType.Access)
 
                 ' Allow is read from the first row only, so all rows for one rider are
                 ' expected to share the same Allow value. If the state is not listed, the
                 ' rider passes when Allow is True and fails otherwise. If the state is listed
                 ' and Allow is False, the rider fails.
-                If dataDisclosure.Rows.Count > 0 Then
-                    allowed = dataDisclosure.Rows(0)("Allow").ToString
-                    dataDisc = dataDisclosure.Select("State=" & stateCode)
-                    If dataDisc.Length = 0 Then
+                If riderStates.Rows.Count > 0 Then
+                    allowed = riderStates.Rows(0)("Allow").ToString
+                    foundRows = riderStates.Select("State=" & stateCode)
+                    If foundRows.Length = 0 Then
                         If allowed Then ' allow for other states, do nothing.
                             GoTo firstCheck
                         Else ' don't allow for other states, must fail the rider.
@@ -530,7 +530,7 @@ Public Class InputPresenter
                     End If
 
                     ' Check to make sure that the allowed states are checked;
-                    If dataDisc.Length > 0 Then
+                    If foundRows.Length > 0 Then
                         oneAllowed = True
                         If allowed = False Then
                             If oneAllowed = True Then
@@ -544,7 +544,7 @@ firstCheck:
 
                 ' If this is the first pass (the base product), reset the counter so
                 ' that the riders are checked from the first one on.
-                dataDisclosure = Nothing
+                riderStates = Nothing
                 If firstPass Then
                     ridCtr = -1 : firstPass = False
                 End If
@@ -562,10 +562,10 @@ LoopBottom:
             ' Use max/min age;
             Dim maxIssueAge As Integer
             Dim minIssueAge As Integer
-            selectStr = "(((Plan)=" & productIndex & ") AND ((Gender)=" & 0 & ") AND ((Tobacco)=" & 0 & ") AND ((State)=" & stateCode & "))"
-            dataDisc = dtEditStates.Select(selectStr)
-            If dataDisc.Length > 0 Then
-                maxIssueAge = CInt(dataDisc(0)("MaxIssAge").ToString)
+            selectStr = "(((Plan)=" & plan & ") AND ((Gender)=" & 0 & ") AND ((Tobacco)=" & 0 & ") AND ((State)=" & stateCode & "))"
+            foundRows = dtEditStates.Select(selectStr)
+            If foundRows.Length > 0 Then
+                maxIssueAge = CInt(foundRows(0)("MaxIssAge").ToString)
                 If maxIssueAge = -1 Then
                     view.DisplayErrorMessage("The selected plan is not allowed in the state " & view.State & ".  Please change either the state or the plan.")
                     view.StateCodeSetFocus()
@@ -576,13 +576,13 @@ LoopBottom:
             ' Then looks for the exact gender, tobacco and state row, where -1 again means not
             ' offered. An out-of-range age is rejected and clamped to the nearer limit in the
             ' view. For example, with limits 0..65, an entry of 70 is replaced with 65.
-            selectStr = "(((Plan)=" & productIndex & ") AND ((Gender)=" & gender & ") AND ((Tobacco)=" & _
+            selectStr = "(((Plan)=" & plan & ") AND ((Gender)=" & gender & ") AND ((Tobacco)=" & _
                 tobacco & ") AND ((State)=" & stateCode & "))"
 
-            dataDisc = dtEditStates.Select(selectStr)
-            If dataDisc.Length > 0 Then
-                maxIssueAge = CInt(dataDisc(0)("MaxIssAge").ToString)
-                minIssueAge = CInt(dataDisc(0)("MinIssAge").ToString)
+            foundRows = dtEditStates.Select(selectStr)
+            If foundRows.Length > 0 Then
+                maxIssueAge = CInt(foundRows(0)("MaxIssAge").ToString)
+                minIssueAge = CInt(foundRows(0)("MinIssAge").ToString)
 
                 If maxIssueAge = -1 Then
                     view.DisplayErrorMessage("The selected plan, gender, and tobacco are not available in this state.")
@@ -1895,25 +1895,25 @@ LoopBottom:
         '   selectchoose which report to print (the variable "option") is the
         '   selected report to display.  This allows you to choose different
         '   reports with the same output routine
-        Dim rc As Boolean
-        rc = True
+        Dim blnFirstPage As Boolean
+        blnFirstPage = True
 
         ' Start Page
-        Dim strptr1 As Short
+        Dim intFirstPage As Short
 
 
         ' End Page:
-        Dim strptr2 As Short
+        Dim intLastPage As Short
 
         Dim ctr As Integer
 
         ' Determine the starting and ending page of the report;
         If pintReport = -1 Then
-            strptr1 = 0
-            strptr2 = 11
+            intFirstPage = 0
+            intLastPage = 11
         Else
-            strptr1 = pintReport
-            strptr2 = pintReport
+            intFirstPage = pintReport
+            intLastPage = pintReport
         End If
 
         ' The pages show the case's computed values, so the case is computed first.
@@ -1926,7 +1926,7 @@ LoopBottom:
         If Not MapVariablesOutput(plngID) Then Exit Sub
 
         ' Update the look values as necessary.
-        UpdateLookupValues(strptr1, strptr2)
+        UpdateLookupValues(intFirstPage, intLastPage)
 
         ' Populate the illustration number.
         glngCaseID = plngID
@@ -1934,8 +1934,8 @@ LoopBottom:
         Dim ridCtr As CIllus.eRider
 
         ' Loaded pages keep their page number as gintReportNumber. Skipped pages change
-        ' nothing and do not clear rc.
-        For ctr = strptr1 To strptr2
+        ' nothing and do not clear blnFirstPage.
+        For ctr = intFirstPage To intLastPage
             ' Choose the template to use;
             If ctr <= 6 Then
                 ' If the report is Comprehensive Rider, then don't print out the
@@ -1980,13 +1980,13 @@ LoopBottom:
                 End If
             End If
 
-            ' rc is True only for the first page actually loaded, and every later page is
+            ' blnFirstPage is True only for the first page actually loaded, and every later page is
             ' loaded with False. When gblnASP is set, no page is loaded, but ShowReport still
             ' runs.
             If gblnASP = False Then
-                view.LoadReport(ctr, rc)
+                view.LoadReport(ctr, blnFirstPage)
 
-                If rc Then rc = False
+                If blnFirstPage Then blnFirstPage = False
             End If
 
         Next ' move on to next report.

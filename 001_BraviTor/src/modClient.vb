@@ -236,7 +236,7 @@ Module modClient
         SDDAngleN = sngTA * ((1 + psngInterest) ^ pintDur)
 
     End Function
-    Private Function MapVariables(ByVal pintRow As Integer) As Boolean
+    Private Function MapVariables(ByVal plngCaseID As Integer) As Boolean
 
         Dim strSQL As String
 
@@ -1269,7 +1269,7 @@ Not_Next_Row:
         Dim strSQL As String
         Dim strValues As String
         Dim strFields As String
-        Dim strCaseFactor As String
+        Dim strLookupReportType As String
         Dim strYear As String
 
         Dim strCurrency As String
@@ -1314,15 +1314,15 @@ Not_Next_Row:
 
         If UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportTrad Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportSPWL Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportTerm Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportGradedBenefit Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportFE Then
 
-            strCaseFactor = sysLU(CIllus.eLookupDescription.LookupReportType, CInt(genuReportType), "SN")
+            strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, CInt(genuReportType), "SN")
 
-            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET tbl08Summary" + strCaseFactor & ".Year_5 = 'N/A'" + vbCrLf
+            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET tbl08Summary" + strLookupReportType & ".Year_5 = 'N/A'" + vbCrLf
 
-            strSQL = strSQL & ", tbl08Summary" & strCaseFactor & ".Year_10 = 'N/A'" & vbCrLf
+            strSQL = strSQL & ", tbl08Summary" & strLookupReportType & ".Year_10 = 'N/A'" & vbCrLf
 
-            strSQL = strSQL & ", tbl08Summary" & strCaseFactor & ".Year_20 = 'N/A'" & vbCrLf
+            strSQL = strSQL & ", tbl08Summary" & strLookupReportType & ".Year_20 = 'N/A'" & vbCrLf
 
-            strSQL = strSQL & ", tbl08Summary" & strCaseFactor & ".Year_" & lintLastAge & " = 'N/A';"
+            strSQL = strSQL & ", tbl08Summary" & strLookupReportType & ".Year_" & lintLastAge & " = 'N/A';"
 
             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
@@ -1495,78 +1495,78 @@ Not_Next_Row:
 
                     If UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportTrad Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportSPWL Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportFE Or UpgradeSupport.CIllus_definst.genuReportType = CIllus.eReportType.ReportGradedBenefit Then
 
-                        strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblTotalCVGtd(intYr), strNumber) & "'" & vbCrLf
+                        strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblTotalCVGtd(intYr), strNumber) & "'" & vbCrLf
                         strSQL = strSQL & "WHERE ValueType='G' and ValueID=1"
                         ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                        strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblTotalDBGtd(intYr), strNumber) & "'" & vbCrLf
+                        strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblTotalDBGtd(intYr), strNumber) & "'" & vbCrLf
                         strSQL = strSQL & "WHERE ValueType='G' and ValueID=2"
                         ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
                         If gintDivOption = CIllus.eDividendOptions.DivCash Then
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblDivAccumPolicy(intYr), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblDivAccumPolicy(intYr), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='C' and ValueID=1"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblDivAccumPolicy(intYr) / 2, strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblDivAccumPolicy(intYr) / 2, strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='M' and ValueID=1"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
                         ElseIf gintDivOption = CIllus.eDividendOptions.DivAccum Then
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblNetCV(intYr), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblNetCV(intYr), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='C' and ValueID=2"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((madblTotalCVGtd(intYr) + madblNetCV(intYr)) / 2, strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((madblTotalCVGtd(intYr) + madblNetCV(intYr)) / 2, strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='M' and ValueID=2"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblTotalDBGtd(intYr) + madblDivAccumPolicy(intYr), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblTotalDBGtd(intYr) + madblDivAccumPolicy(intYr), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='C' and ValueID=3"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((madblTotalDBGtd(intYr) + madblDivAccumPolicy(intYr) + madblTotalDBGtd(intYr)) / 2, strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((madblTotalDBGtd(intYr) + madblDivAccumPolicy(intYr) + madblTotalDBGtd(intYr)) / 2, strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='M' and ValueID=3"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
                         ElseIf gintDivOption = CIllus.eDividendOptions.DivPUA Then
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblNetCV(intYr), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblNetCV(intYr), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='C' and ValueID=4"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((madblTotalCVGtd(intYr) + madblNetCV(intYr)) / 2, strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((madblTotalCVGtd(intYr) + madblNetCV(intYr)) / 2, strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='M' and ValueID=4"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format(madblTotalDBNonGtd(intYr), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format(madblTotalDBNonGtd(intYr), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='C' and ValueID=5"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((madblTotalDBGtd(intYr) + madblTotalDBNonGtd(intYr)) / 2, strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((madblTotalDBGtd(intYr) + madblTotalDBNonGtd(intYr)) / 2, strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE ValueType='M' and ValueID=5"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
                         End If
                     Else
-                        strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((gadblBasePrem(intYr) * gsngMemberFeeFactor), strNumber) & "'" & vbCrLf
+                        strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((gadblBasePrem(intYr) * gsngMemberFeeFactor), strNumber) & "'" & vbCrLf
                         strSQL = strSQL & "WHERE GtdValueID=1"
                         ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
 
                         If gblnAdb Then
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((gadblADBPrem(intYr) * gsngMemberFeeFactor), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((gadblADBPrem(intYr) * gsngMemberFeeFactor), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE GtdValueID=2"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
                         End If
                         If gblnWaiver Then
-                            strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((gadblWPPrem(intYr) * gsngMemberFeeFactor), strNumber) & "'" & vbCrLf
+                            strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((gadblWPPrem(intYr) * gsngMemberFeeFactor), strNumber) & "'" & vbCrLf
                             strSQL = strSQL & "WHERE GtdValueID=3"
                             ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
                         End If
 
-                        strSQL = "UPDATE tbl08Summary" & strCaseFactor & " SET Year_" & strYear & " = '" & Format((madblTotalDBGtd(intYr)), strNumber) & "'" & vbCrLf
+                        strSQL = "UPDATE tbl08Summary" & strLookupReportType & " SET Year_" & strYear & " = '" & Format((madblTotalDBGtd(intYr)), strNumber) & "'" & vbCrLf
                         strSQL = strSQL & "WHERE GtdValueID=4"
 
                         ObjDB.ExecuteSQL(strSQL, Database.DBType.Aspdb)
@@ -1591,11 +1591,11 @@ Print_total_not_needed:
     End Sub
     Private Sub AccumulateValuesAnnuity(ByRef pasngPrem() As Single, ByRef pasngdb() As Single)
 
-        Dim adblSurrCharge() As Double
-        Dim adblAccumBaseDivMonthly() As Double
-        Dim adblTotalCV() As Double
-        Dim sngAccumRate As Single
-        Dim sngAccumRateGtd As Single
+        Dim adblNonGtdSurrValue() As Double
+        Dim adblNonGtdAccountValue() As Double
+        Dim adblGtdSurrValue() As Double
+        Dim sngNonGtdPayoutFactor As Single
+        Dim sngGtdPayoutFactor As Single
 
         Dim lintYrBar As Integer
         Dim lintYrCtr As Integer
@@ -1612,13 +1612,13 @@ Print_total_not_needed:
         ObjDB = New Database
 
 
-        Dim dblNFYAccumRate As Double
-        Dim dblNFYAccumRateGtd As Double
+        Dim dblPriorNonGtdAccountValue As Double
+        Dim dblPriorGtdAccountValue As Double
 
-        ReDim adblAccumBaseDivMonthly(121)
+        ReDim adblNonGtdAccountValue(121)
 
-        ReDim adblSurrCharge(121)
-        ReDim adblTotalCV(121)
+        ReDim adblNonGtdSurrValue(121)
+        ReDim adblGtdSurrValue(121)
 
         strCurrency = "#,##0.00"
         strNumber = "#,##0"
@@ -1636,45 +1636,45 @@ Print_total_not_needed:
                 If lintYrBar = 1 Then
                     If gadblBasePrem(2) <> 0 Then
                         madblTotalCVGtd(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngGtdInterest, 1, msngModeFactor), 2)
-                        adblAccumBaseDivMonthly(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngCurrentAccumRate, 1, msngModeFactor), 2)
+                        adblNonGtdAccountValue(lintYrBar) = RoundFn(gadblBasePrem(2) * SDDAngleN(gsngCurrentAccumRate, 1, msngModeFactor), 2)
                     Else
                         madblTotalCVGtd(lintYrBar) = 0
-                        adblAccumBaseDivMonthly(lintYrBar) = 0
+                        adblNonGtdAccountValue(lintYrBar) = 0
                     End If
 
                     madblTotalCVGtd(lintYrBar) = madblTotalCVGtd(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngGtdInterest)
-                    adblAccumBaseDivMonthly(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngCurrentAccumRate)
+                    adblNonGtdAccountValue(lintYrBar) = adblNonGtdAccountValue(lintYrBar) + (gadblBasePrem(1) - gadblBasePrem(2)) * (1 + gsngCurrentAccumRate)
                 Else
                     madblTotalCVGtd(lintYrBar) = RoundFn(madblTotalCVGtd(lintYrBar - 1) * (1 + gsngGtdInterest), 2)
-                    adblAccumBaseDivMonthly(lintYrBar) = RoundFn(adblAccumBaseDivMonthly(lintYrBar - 1) * (1 + gsngCurrentAccumRateRenewal), 2)
+                    adblNonGtdAccountValue(lintYrBar) = RoundFn(adblNonGtdAccountValue(lintYrBar - 1) * (1 + gsngCurrentAccumRateRenewal), 2)
                     If gadblBasePrem(lintYrBar) <> 0 Then
                         madblTotalCVGtd(lintYrBar) = madblTotalCVGtd(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngGtdInterest, 1, msngModeFactor), 2)
-                        adblAccumBaseDivMonthly(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngCurrentAccumRateRenewal, 1, msngModeFactor), 2)
+                        adblNonGtdAccountValue(lintYrBar) = adblNonGtdAccountValue(lintYrBar) + RoundFn(gadblBasePrem(lintYrBar) * SDDAngleN(gsngCurrentAccumRateRenewal, 1, msngModeFactor), 2)
                     End If
                 End If
 
                 If gasngSC(lintYrBar) > 0 Then
                     If lintYrBar = 1 Then
-                        dblNFYAccumRateGtd = 0
+                        dblPriorGtdAccountValue = 0
                     Else
-                        dblNFYAccumRateGtd = madblTotalCVGtd(lintYrBar - 1)
+                        dblPriorGtdAccountValue = madblTotalCVGtd(lintYrBar - 1)
                     End If
-                    adblTotalCV(lintYrBar) = madblTotalCVGtd(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblNFYAccumRateGtd * gasngSC(lintYrBar)
+                    adblGtdSurrValue(lintYrBar) = madblTotalCVGtd(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblPriorGtdAccountValue * gasngSC(lintYrBar)
 
                     If lintYrBar = 1 Then
-                        dblNFYAccumRate = 0
+                        dblPriorNonGtdAccountValue = 0
                     Else
-                        dblNFYAccumRate = adblAccumBaseDivMonthly(lintYrBar - 1)
+                        dblPriorNonGtdAccountValue = adblNonGtdAccountValue(lintYrBar - 1)
                     End If
-                    adblSurrCharge(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblNFYAccumRate * gasngSC(lintYrBar)
+                    adblNonGtdSurrValue(lintYrBar) = adblNonGtdAccountValue(lintYrBar) * (1 - gasngSC(lintYrBar)) + 0.1 * dblPriorNonGtdAccountValue * gasngSC(lintYrBar)
                 Else
-                    adblTotalCV(lintYrBar) = madblTotalCVGtd(lintYrBar)
-                    adblSurrCharge(lintYrBar) = adblAccumBaseDivMonthly(lintYrBar)
+                    adblGtdSurrValue(lintYrBar) = madblTotalCVGtd(lintYrBar)
+                    adblNonGtdSurrValue(lintYrBar) = adblNonGtdAccountValue(lintYrBar)
                 End If
 
                 If lintYrBar = gintLastDur Then
                     If gsngCurrentAccumRate - gsngCurrentAccumRateRenewal > 0.001 Or gsngCurrentAccumRate - gsngCurrentAccumRateRenewal < -0.001 Then
-                        gdblCurrentYield = SolveFor(adblSurrCharge(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, gintLastDur)
+                        gdblCurrentYield = SolveFor(adblNonGtdSurrValue(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, gintLastDur)
                     Else
                         gdblCurrentYield = gsngCurrentAccumRate
                     End If
@@ -1686,7 +1686,7 @@ Print_total_not_needed:
                     End If
                 ElseIf lintYrBar = 10 Then
                     If gsngCurrentAccumRate - gsngCurrentAccumRateRenewal > 0.001 Or gsngCurrentAccumRate - gsngCurrentAccumRateRenewal < -0.001 Then
-                        gdblCurrentYieldAt10 = SolveFor(adblSurrCharge(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, 10)
+                        gdblCurrentYieldAt10 = SolveFor(adblNonGtdSurrValue(lintYrBar), gsngCurrentAccumRate, gsngCurrentAccumRateRenewal, gcsngAnnuityRenewalSpread, 20, 10)
                     Else
                         gdblCurrentYieldAt10 = gsngCurrentAccumRate
                     End If
@@ -1700,8 +1700,8 @@ Print_total_not_needed:
 
                     strValues = "0, 0, " & Format(lintYrBar, strNumber) & ", '" & Format(gintIssueAge + lintYrBar, strNumber) & "', " & vbCrLf
                     strValues = strValues & "'" & Format(lintYrBar, strNumber) & "', '" & Format(gadblBasePrem(lintYrBar), strCurrency) & "', " & vbCrLf
-                    strValues = strValues & "'" & Format(madblTotalCVGtd(lintYrBar), strCurrency) & "', '" & Format(adblTotalCV(lintYrBar), strCurrency) & "', " & vbCrLf
-                    strValues = strValues & "'" & Format(adblAccumBaseDivMonthly(lintYrBar), strCurrency) & "', '" & Format(adblSurrCharge(lintYrBar), strCurrency) & "'"
+                    strValues = strValues & "'" & Format(madblTotalCVGtd(lintYrBar), strCurrency) & "', '" & Format(adblGtdSurrValue(lintYrBar), strCurrency) & "', " & vbCrLf
+                    strValues = strValues & "'" & Format(adblNonGtdAccountValue(lintYrBar), strCurrency) & "', '" & Format(adblNonGtdSurrValue(lintYrBar), strCurrency) & "'"
 
                     strSQL = "INSERT INTO " & strTableName & " ( " & strFields & " )" & vbCrLf
                     strSQL = strSQL & "SELECT " & strValues
@@ -1717,13 +1717,13 @@ Print_total_not_needed:
                 End If
             Next lintYrBar
 
-            sngAccumRateGtd = GetPayoutFactor("G", 10)
+            sngGtdPayoutFactor = GetPayoutFactor("G", 10)
 
-            gsngGtdPayout = RoundFn(madblTotalCVGtd(gintLastDur) / 1000 * sngAccumRateGtd, 2)
+            gsngGtdPayout = RoundFn(madblTotalCVGtd(gintLastDur) / 1000 * sngGtdPayoutFactor, 2)
 
-            sngAccumRate = GetPayoutFactor("C", 10)
+            sngNonGtdPayoutFactor = GetPayoutFactor("C", 10)
 
-            gsngNonGtdPayout = RoundFn(adblAccumBaseDivMonthly(gintLastDur) / 1000 * sngAccumRate, 2)
+            gsngNonGtdPayout = RoundFn(adblNonGtdAccountValue(gintLastDur) / 1000 * sngNonGtdPayoutFactor, 2)
         Finally
             ObjDB.CloseConnection(Database.DBType.Aspdb)
         End Try

@@ -466,14 +466,14 @@ ErrorChk:
         '                   payments, this is equal to 1
 
         Dim dblTempProd As Double
-        Dim dlb1MinusBeta As Double
-        Dim dlbUpperMRate As Double
-        Dim dblDelta As Double
+        Dim dbl1MinusV As Double
+        Dim dblDUpperM As Double
+        Dim dblIUpperM As Double
 
         dblTempProd = v(pdblIntRate)
 
         ' Holds 1 - v, the annual discount rate d.
-        dlb1MinusBeta = 1 - dblTempProd
+        dbl1MinusV = 1 - dblTempProd
 
         'Annualized mode annuity to get the "best" alpha
         'from formula above (for monthly payments)
@@ -485,14 +485,14 @@ ErrorChk:
 
             If pintMode >= 1 Then
 
-                dblDelta = IUpperM(pdblIntRate, pintMode)
+                dblIUpperM = IUpperM(pdblIntRate, pintMode)
 
-                dlbUpperMRate = DUpperM(pdblIntRate, pintMode)
+                dblDUpperM = DUpperM(pdblIntRate, pintMode)
 
-                Alpha = pdblIntRate * dlb1MinusBeta / (dblDelta * dlbUpperMRate)
+                Alpha = pdblIntRate * dbl1MinusV / (dblIUpperM * dblDUpperM)
 
             Else
-                Alpha = pdblIntRate * dlb1MinusBeta / (Delta(pdblIntRate) ^ 2)
+                Alpha = pdblIntRate * dbl1MinusV / (Delta(pdblIntRate) ^ 2)
             End If
 
         Else
@@ -600,17 +600,17 @@ ErrorChk:
         '       i
         'delta = log(1 + i),    beta = (1 - v) / delta
 
-        Dim dlbUpperMRate As Double
-        Dim dblDelta As Double
+        Dim dblDUpperM As Double
+        Dim dblIUpperM As Double
 
         If Delta(pdblIntRate) <> 0 Then
             If pintMode >= 1 Then
 
-                dblDelta = IUpperM(pdblIntRate, pintMode)
+                dblIUpperM = IUpperM(pdblIntRate, pintMode)
 
-                dlbUpperMRate = DUpperM(pdblIntRate, pintMode)
+                dblDUpperM = DUpperM(pdblIntRate, pintMode)
 
-                Beta = (pdblIntRate - dblDelta) / (dblDelta * dlbUpperMRate)
+                Beta = (pdblIntRate - dblIUpperM) / (dblIUpperM * dblDUpperM)
 
             ElseIf pintMode = 0 Then
                 Beta = (pdblIntRate - Delta(pdblIntRate)) / (Delta(pdblIntRate) ^ 2)

@@ -30,32 +30,32 @@ Module modOutput
     Public Function MapVariablesOutput(ByVal plngID As Integer) As Boolean
         ' Loads the case and the preparing user into the shared globals the Page routines read.
         Dim oDB As New Database
-        Dim dt1 As DataTable
+        Dim dtUI As DataTable
         Dim sSQL As String
-        Dim dts02 As DataTable
+        Dim dtUser As DataTable
         Dim intCount As Short
         'tbl01User
         sSQL = "Select * from tbl01UI where [CaseID] = " & CStr(plngID)
-        dt1 = oDB.GetDataTable(sSQL, Database.DBType.DBUI)
+        dtUI = oDB.GetDataTable(sSQL, Database.DBType.DBUI)
 
         ' A missing case only shows an error. The globals keep their earlier values and the
         ' function still returns True.
-        If dt1.Rows.Count = 0 Then
+        If dtUI.Rows.Count = 0 Then
             gerrHandler.DisplayError("modOutput.MapVariablesOutput", "The case ID " & CStr(plngID) & " has not been found.")
         Else
             ' Each column read through CInt, CSng, CDbl or CBool must hold a value. A null turns
             ' into an empty string, which these conversions reject.
-            gintGender = CInt(dt1.Rows(0).Item("Gender").ToString)
-            gintSubCode = CInt(dt1.Rows(0).Item("SubCode").ToString)
+            gintGender = CInt(dtUI.Rows(0).Item("Gender").ToString)
+            gintSubCode = CInt(dtUI.Rows(0).Item("SubCode").ToString)
             ' For an annuity, genuProdID is not taken from the case row, so its current value
             ' stays.
             If genuProductType <> CIllus.eProductType.ProductAnnuity Then
-                genuProdID = CInt(dt1.Rows(0).Item("ProdID").ToString)
+                genuProdID = CInt(dtUI.Rows(0).Item("ProdID").ToString)
             End If
-            gblnAdb = CBool(dt1.Rows(0).Item("ADB").ToString)
-            gblnWaiver = CBool(dt1.Rows(0).Item("Waiver").ToString)
-            gblnPayor = CBool(dt1.Rows(0).Item("payorBenefit").ToString)
-            gblnGIPO = CBool(dt1.Rows(0).Item("GIPO").ToString)
+            gblnAdb = CBool(dtUI.Rows(0).Item("ADB").ToString)
+            gblnWaiver = CBool(dtUI.Rows(0).Item("Waiver").ToString)
+            gblnPayor = CBool(dtUI.Rows(0).Item("payorBenefit").ToString)
+            gblnGIPO = CBool(dtUI.Rows(0).Item("GIPO").ToString)
 
             If CIllus_definst.genuReportType = CIllus.eReportType.ReportTerm Or CIllus_definst.genuReportType = CIllus.eReportType.ReportGradedBenefit Then
                 mintTotalPages = 5
@@ -69,45 +69,45 @@ Module modOutput
             ' plus ADB and Waiver gives 6 + Abs(-1 - 1) = 8. gblnTermRider is not read from the
             ' case row here; its current value is used.
             mintTotalPages = mintTotalPages + Math.Abs(CInt(gblnAdb) + CInt(gblnWaiver) + CInt(gblnPayor) + CInt(gblnGIPO) + CInt(gblnTermRider))
-            gsngADBUnits = CSng(dt1.Rows(0).Item("ADBAmount").ToString)
-            gintPayorAge = CInt(dt1.Rows(0).Item("PayorAge").ToString)
+            gsngADBUnits = CSng(dtUI.Rows(0).Item("ADBAmount").ToString)
+            gintPayorAge = CInt(dtUI.Rows(0).Item("PayorAge").ToString)
 
-            gintDivOption = CInt(dt1.Rows(0).Item("DivOption").ToString)
+            gintDivOption = CInt(dtUI.Rows(0).Item("DivOption").ToString)
 
-            gintTobacco = CInt(dt1.Rows(0).Item("Tobacco").ToString)
-            gintMode = CInt(dt1.Rows(0).Item("Mode").ToString)
+            gintTobacco = CInt(dtUI.Rows(0).Item("Tobacco").ToString)
+            gintMode = CInt(dtUI.Rows(0).Item("Mode").ToString)
 
             ' For an annuity, the SubCode column holds the accumulation rate as a percent. SubCode
             ' 3 gives 0.03.
             If genuProductType = CIllus.eProductType.ProductAnnuity Then
-                gsngDivAccumRate = CSng(dt1.Rows(0).Item("SubCode").ToString) * 0.01
+                gsngDivAccumRate = CSng(dtUI.Rows(0).Item("SubCode").ToString) * 0.01
             Else
                 gsngDivAccumRate = DivAccumRate
             End If
             ' AmountDefined decides what the given amount means. If it is true, the amount is the
             ' face amount (choice 0). Otherwise it is the gross premium (choice 1).
-            If CBool(dt1.Rows(0).Item("AmountDefined").ToString) Then
-                gdblAmountGiven = CDbl(dt1.Rows(0).Item("FaceAmount").ToString)
+            If CBool(dtUI.Rows(0).Item("AmountDefined").ToString) Then
+                gdblAmountGiven = CDbl(dtUI.Rows(0).Item("FaceAmount").ToString)
                 gintAmountChoice = CIllus.ePremiumFace.pfGivenFace
             Else
-                gdblAmountGiven = CDbl(dt1.Rows(0).Item("GrossPremium").ToString)
+                gdblAmountGiven = CDbl(dtUI.Rows(0).Item("GrossPremium").ToString)
                 gintAmountChoice = CIllus.ePremiumFace.pfGivenPremium
             End If
-            gintIssueAge = CInt(dt1.Rows(0).Item("IssueAge").ToString)
-            gsngMembershipDues = CSng(dt1.Rows(0).Item("MembershipDues").ToString)
-            gstrInsuredName = dt1.Rows(0).Item("Name").ToString
-            gstrCouncil = dt1.Rows(0).Item("Council").ToString
-            gstrLocatedAt = dt1.Rows(0).Item("CouncilLocation").ToString
-            genuState = CInt(dt1.Rows(0).Item("StateCode").ToString)
+            gintIssueAge = CInt(dtUI.Rows(0).Item("IssueAge").ToString)
+            gsngMembershipDues = CSng(dtUI.Rows(0).Item("MembershipDues").ToString)
+            gstrInsuredName = dtUI.Rows(0).Item("Name").ToString
+            gstrCouncil = dtUI.Rows(0).Item("Council").ToString
+            gstrLocatedAt = dtUI.Rows(0).Item("CouncilLocation").ToString
+            genuState = CInt(dtUI.Rows(0).Item("StateCode").ToString)
 
-            glngCaseID = CInt(dt1.Rows(0).Item("CaseID").ToString)
-            glngUserID = CLng(dt1.Rows(0).Item("UserID").ToString)
+            glngCaseID = CInt(dtUI.Rows(0).Item("CaseID").ToString)
+            glngUserID = CLng(dtUI.Rows(0).Item("UserID").ToString)
             ' Units and children are read only when the column is not empty and the rider is on.
             ' Otherwise both are 0, which makes the term rider premium (per-child premium times
             ' children) 0 on the premium and rider pages.
-            If ((dt1.Rows(0).Item("TermTo25RiderUnits").ToString <> "") And gblnTermRider) Then
-                gintTermTo25Units = CInt(dt1.Rows(0).Item("TermTo25RiderUnits").ToString)
-                gintNumberOfChildren = CInt(dt1.Rows(0).Item("NumChildren").ToString)
+            If ((dtUI.Rows(0).Item("TermTo25RiderUnits").ToString <> "") And gblnTermRider) Then
+                gintTermTo25Units = CInt(dtUI.Rows(0).Item("TermTo25RiderUnits").ToString)
+                gintNumberOfChildren = CInt(dtUI.Rows(0).Item("NumChildren").ToString)
             Else
                 gintTermTo25Units = 0
                 gintNumberOfChildren = 0
@@ -117,11 +117,11 @@ Module modOutput
             'tbl01User
             sSQL = "SELECT tbl01User.* From tbl01User WHERE ((tbl01User.UserID)=" & CStr(glngUserID) & ")"
 
-            dts02 = oDB.GetDataTable(sSQL, Database.DBType.DBUI)
+            dtUser = oDB.GetDataTable(sSQL, Database.DBType.DBUI)
 
             ' A missing user is reported but processing continues. The prepared-by name is not
             ' changed, and the address lines stay single spaces.
-            If dts02.Rows.Count = 0 Then
+            If dtUser.Rows.Count = 0 Then
                 gerrHandler.DisplayError("modOutput.MapVariablesOutput", "The user ID " & CStr(glngUserID) & " does not exist")
             End If
 
@@ -131,17 +131,17 @@ Module modOutput
                 gastrAddress(intCount) = " "
             Next intCount
 
-            If dts02.Rows.Count > 0 Then
-                gstrPreparedBy = dts02.Rows(0).Item("UserName").ToString
+            If dtUser.Rows.Count > 0 Then
+                gstrPreparedBy = dtUser.Rows(0).Item("UserName").ToString
 
                 ' Address lines are packed. Each field that is present takes the next slot, so a
                 ' missing Address2 moves the city line up to slot 1. There are at most four
                 ' fields, which fit slots 0 to 3.
                 intCount = 0
 
-                If Not IsDBNull(dts02.Rows(0).Item("Address1").ToString) Then
-                    If Len(dts02.Rows(0).Item("Address1").ToString) > 0 Then
-                        gastrAddress(intCount) = dts02.Rows(0).Item("Address1").ToString
+                If Not IsDBNull(dtUser.Rows(0).Item("Address1").ToString) Then
+                    If Len(dtUser.Rows(0).Item("Address1").ToString) > 0 Then
+                        gastrAddress(intCount) = dtUser.Rows(0).Item("Address1").ToString
 
                         If gastrAddress(intCount) = "" Then
                             gastrAddress(intCount) = " "
@@ -150,9 +150,9 @@ Module modOutput
                     End If
                 End If
 
-                If Not IsDBNull(dts02.Rows(0).Item("Address2").ToString) Then
-                    If Len(dts02.Rows(0).Item("Address2").ToString) > 0 Then
-                        gastrAddress(intCount) = dts02.Rows(0).Item("Address2").ToString
+                If Not IsDBNull(dtUser.Rows(0).Item("Address2").ToString) Then
+                    If Len(dtUser.Rows(0).Item("Address2").ToString) > 0 Then
+                        gastrAddress(intCount) = dtUser.Rows(0).Item("Address2").ToString
 
                         If gastrAddress(intCount) = "" Then
                             gastrAddress(intCount) = " "
@@ -161,10 +161,10 @@ Module modOutput
                     End If
                 End If
 
-                If Not IsDBNull(dts02.Rows(0).Item("City").ToString) Or Not IsDBNull(dts02.Rows(0).Item("State").ToString) Or Not IsDBNull(dts02.Rows(0).Item("Zip").ToString) Then
+                If Not IsDBNull(dtUser.Rows(0).Item("City").ToString) Or Not IsDBNull(dtUser.Rows(0).Item("State").ToString) Or Not IsDBNull(dtUser.Rows(0).Item("Zip").ToString) Then
                     ' A null State finds no table 10 entry and leaves the state empty. The line
                     ' always reads "City, state, Zip".
-                    gastrAddress(intCount) = dts02.Rows(0).Item("City").ToString & ", " & sysLU(CIllus.eLookupDescription.LookupState, CInt(GetEnteredValue(dts02.Rows(0).Item("State"), 0)), "SN") & ", " & dts02.Rows(0).Item("Zip").ToString
+                    gastrAddress(intCount) = dtUser.Rows(0).Item("City").ToString & ", " & sysLU(CIllus.eLookupDescription.LookupState, CInt(GetEnteredValue(dtUser.Rows(0).Item("State"), 0)), "SN") & ", " & dtUser.Rows(0).Item("Zip").ToString
 
                     If gastrAddress(intCount) = "" Then
                         gastrAddress(intCount) = " "
@@ -172,9 +172,9 @@ Module modOutput
                     intCount = intCount + 1
                 End If
 
-                If Not IsDBNull(dts02.Rows(0).Item("Telephone").ToString) Then
-                    If Len(dts02.Rows(0).Item("Telephone").ToString) > 0 Then
-                        gastrAddress(intCount) = dts02.Rows(0).Item("Telephone").ToString
+                If Not IsDBNull(dtUser.Rows(0).Item("Telephone").ToString) Then
+                    If Len(dtUser.Rows(0).Item("Telephone").ToString) > 0 Then
+                        gastrAddress(intCount) = dtUser.Rows(0).Item("Telephone").ToString
 
                         If gastrAddress(intCount) = "" Then
                             gastrAddress(intCount) = " "
@@ -207,7 +207,7 @@ Module modOutput
         Dim oDB As New Database
         Dim udtReportName As CIllus.eReportNameBase
         Dim udtRider As CIllus.eRider
-        Dim dtbReportNames As DataTable
+        Dim dtbLookup As DataTable
         Dim intReportNum As Short
         Dim intPageNum As Short
         Dim intPageID As Short
@@ -265,7 +265,7 @@ Module modOutput
                     ' a run that starts after the cover still has lookup rows and a short name for
                     ' the pages that follow.
                     strSQL = "Select * from tbl08rptLookup where " & strLUCriteria
-                    dtbReportNames = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
+                    dtbLookup = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
                     strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, intReportType, "SN")
                     If intPageID >= pintFirstPage Then
                         Page0Var(intPageNum, strVariables, intMaxIndex, CIllus_definst.genuReportTypeCP)
@@ -277,7 +277,7 @@ Module modOutput
 
                     strLUCriteria = "ReportType = " & CStr(CIllus_definst.genuReportType)
                     strSQL = "Select * from tbl08rptLookup where " & strLUCriteria
-                    dtbReportNames = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
+                    dtbLookup = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
                     intReportType = CShort(genuReportType)
                     strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, intReportType, "SN")
                     If intPageID >= pintFirstPage Then
@@ -287,7 +287,7 @@ Module modOutput
                         Continue For
                     End If
                 ' Definition, premium, dividend, detail and summary pages run no query of their
-                ' own. They reuse dtbReportNames, strLUCriteria, intReportType and
+                ' own. They reuse dtbLookup, strLUCriteria, intReportType and
                 ' strLookupReportType from the last page that set them. Moving or removing the
                 ' cover or explanation query changes what these pages read.
                 Case CIllus.eReportNameBase.ReportNameDefinition
@@ -330,7 +330,7 @@ Module modOutput
                         strLUCriteria = "ReportType = " & CStr(CIllus.eReportType.ReportRider)
 
                         strSQL = "Select * from tbl08rptLookup where " & strLUCriteria
-                        dtbReportNames = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
+                        dtbLookup = oDB.GetDataTable(strSQL, Database.DBType.DBRPTLU)
 
                         intReportType = CIllus.eReportType.ReportRider
                         strLookupReportType = sysLU(CIllus.eLookupDescription.LookupReportType, intReportType, "SN")
@@ -400,7 +400,7 @@ Module modOutput
             For intVarCnt = 100 To intMaxIndex
                 If strVariables(intPageNum, intVarCnt - 100) = Chr(CharTemp) Then
                 Else
-                    LookupVar(dtbReportNames, intVarCnt, intReportNum, strVariables(intPageNum, intVarCnt - 100), strLUCriteria, oDB)
+                    LookupVar(dtbLookup, intVarCnt, intReportNum, strVariables(intPageNum, intVarCnt - 100), strLUCriteria, oDB)
                 End If
             Next intVarCnt
 
@@ -432,7 +432,7 @@ Module modOutput
         Dim strChar As String
         Dim replacedWith As String
         Dim rows() As DataRow
-        Dim strPreviousTemplateFieldValues As String
+        Dim strSetList As String
 
         ' The TypeID 2 row is the template and the TypeID 1 row receives the merged text. The
         ' template row must exist, because Rows(0) is read without a count check.
@@ -493,9 +493,9 @@ Module modOutput
                         End If
                     End If
                 Next intTemplateIndex
-                If strPreviousTemplateFieldValues <> "" Then strPreviousTemplateFieldValues = strPreviousTemplateFieldValues & ", "
+                If strSetList <> "" Then strSetList = strSetList & ", "
                 ' Single quotes are doubled so the merged text stays a valid SQL string literal.
-                strPreviousTemplateFieldValues = strPreviousTemplateFieldValues & "[" & strColName & "] = '" & replacedWith.Replace("'", "''") & "'"
+                strSetList = strSetList & "[" & strColName & "] = '" & replacedWith.Replace("'", "''") & "'"
             End If
 NextColumn:
         Next intCol
@@ -503,7 +503,7 @@ NextColumn:
         ' All merged columns go out in one UPDATE. If no column starting with "var" was merged,
         ' the SET list is empty.
         sSQL = "UPDATE " & pstrTableName & _
-               " SET " & strPreviousTemplateFieldValues & vbCrLf
+               " SET " & strSetList & vbCrLf
         sSQL = sSQL & "WHERE " & pstrTableName & ".TypeID = 1"
         pcnConnect.ExecuteSQL(sSQL, Database.DBType.DBRPTLU)
 
@@ -1545,7 +1545,7 @@ NextColumn:
     Private Sub Page2Var(ByVal pintPage As Short, ByRef pstrValue(,) As String, ByVal pintMaxIndex As Short, ByRef penuReportType As CIllus.eReportType)
         ' Definitions page. The count starts at 99 because each value increments first, so the
         ' first value lands at VarID 100.
-        Dim sngTempBP As Double
+        Dim dblModalDues As Double
         Dim intVarNum As Short
         intVarNum = 99
         If penuReportType = CIllus.eReportType.ReportAnnuity Then
@@ -1613,17 +1613,17 @@ NextColumn:
                 ' Dues are shown per payment. With 36 a year, monthly gives 3, quarterly 9 and
                 ' semi-annual 18. Any other mode leaves the value at 0.
                 If gintMode = CIllus.eMode.ModeAnnual Then
-                    sngTempBP = gsngMembershipDues
+                    dblModalDues = gsngMembershipDues
                 ElseIf gintMode = CIllus.eMode.ModeMonthly Then
-                    sngTempBP = gsngMembershipDues / 12
+                    dblModalDues = gsngMembershipDues / 12
                 ElseIf gintMode = CIllus.eMode.ModeQuarterly Then
-                    sngTempBP = gsngMembershipDues / 4
+                    dblModalDues = gsngMembershipDues / 4
                 ElseIf gintMode = CIllus.eMode.ModeSemiAnnual Then
-                    sngTempBP = gsngMembershipDues / 2
+                    dblModalDues = gsngMembershipDues / 2
                 End If
 
                 intVarNum = intVarNum + 1
-                pstrValue(pintPage, intVarNum - 100) = Format(sngTempBP, "")
+                pstrValue(pintPage, intVarNum - 100) = Format(dblModalDues, "")
                 intVarNum = intVarNum + 1
                 pstrValue(pintPage, intVarNum - 100) = Format(gadblTotalPrem(1), "")
                 If penuReportType <> CIllus.eReportType.ReportFS And penuReportType <> CIllus.eReportType.ReportT25 Then

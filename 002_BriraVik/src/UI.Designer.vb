@@ -54,7 +54,7 @@ Partial Class UI
         Me.SinglePremiumWholeLifeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TermLifeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TermTo7010ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TermTToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TermTo7015ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TermTo7020ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TermTo7030ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NewHorizonsTermTo651UnitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -572,7 +572,7 @@ Partial Class UI
         '
         'TermLifeToolStripMenuItem
         '
-        Me.TermLifeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TermTo7010ToolStripMenuItem, Me.TermTToolStripMenuItem, Me.TermTo7020ToolStripMenuItem, Me.TermTo7030ToolStripMenuItem, Me.NewHorizonsTermTo651UnitToolStripMenuItem, Me.NewHorizonsTermTo652UnitsToolStripMenuItem, Me.NewHorizonsTermTo801UnitToolStripMenuItem, Me.NewHorizonsTermTo802UnitsToolStripMenuItem, Me.TermTo25ToolStripMenuItem3})
+        Me.TermLifeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TermTo7010ToolStripMenuItem, Me.TermTo7015ToolStripMenuItem, Me.TermTo7020ToolStripMenuItem, Me.TermTo7030ToolStripMenuItem, Me.NewHorizonsTermTo651UnitToolStripMenuItem, Me.NewHorizonsTermTo652UnitsToolStripMenuItem, Me.NewHorizonsTermTo801UnitToolStripMenuItem, Me.NewHorizonsTermTo802UnitsToolStripMenuItem, Me.TermTo25ToolStripMenuItem3})
         Me.TermLifeToolStripMenuItem.Name = "TermLifeToolStripMenuItem"
         Me.TermLifeToolStripMenuItem.Size = New System.Drawing.Size(188, 22)
         Me.TermLifeToolStripMenuItem.Text = "Term Life"
@@ -584,12 +584,12 @@ Partial Class UI
         Me.TermTo7010ToolStripMenuItem.Tag = "5"
         Me.TermTo7010ToolStripMenuItem.Text = "Term to 70-10"
         '
-        'TermTToolStripMenuItem
+        'TermTo7015ToolStripMenuItem
         '
-        Me.TermTToolStripMenuItem.Name = "TermTToolStripMenuItem"
-        Me.TermTToolStripMenuItem.Size = New System.Drawing.Size(255, 22)
-        Me.TermTToolStripMenuItem.Tag = "6"
-        Me.TermTToolStripMenuItem.Text = "Term to 70-15"
+        Me.TermTo7015ToolStripMenuItem.Name = "TermTo7015ToolStripMenuItem"
+        Me.TermTo7015ToolStripMenuItem.Size = New System.Drawing.Size(255, 22)
+        Me.TermTo7015ToolStripMenuItem.Tag = "6"
+        Me.TermTo7015ToolStripMenuItem.Text = "Term to 70-15"
         '
         'TermTo7020ToolStripMenuItem
         '
@@ -1398,7 +1398,7 @@ Partial Class UI
     Friend WithEvents PlanMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SinglePremiumWholeLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TermLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TermTToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TermTo7015ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TermTo7010ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TermTo7020ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TermTo7030ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

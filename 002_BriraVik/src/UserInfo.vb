@@ -9,7 +9,7 @@ Public Class UserInfo
 
     Public selectedrow As Integer
     Private presenter As UserInfoPresenter
-    Private masterPage As InputPresenter
+    Private mMasterPresenter As InputPresenter
     ''' <summary>
     ''' Every handler below calls into presenter, so no control event may reach it before this runs.
     ''' </summary>
@@ -22,10 +22,10 @@ Public Class UserInfo
 
     Public Property MasterPresenter() As BraviTor.InputPresenter Implements BraviTor.IUserInfo.MasterPresenter
         Get
-            Return masterPage
+            Return mMasterPresenter
         End Get
         Set(ByVal value As BraviTor.InputPresenter)
-            masterPage = value
+            mMasterPresenter = value
         End Set
     End Property
 
@@ -277,7 +277,7 @@ Public Class UserInfo
     ''' btndel is the Delete button placed in the bottom group. This routes it to the presenter's
     ''' delete step. btnDelete has no Click handler in this class.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndel.Click
+    Private Sub btndel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndel.Click
         presenter.btnDelete_Click()
     End Sub
 End Class
