@@ -77,7 +77,7 @@ Public Class CClient
     ''' </summary>
     Public ReadOnly Property RenewalSpread() As Single
         Get
-            RenewalSpread = 0.005
+            RenewalSpread = gcsngAnnuityRenewalSpread
             If genuState = eStates.StateCanada Then ' modIllus
                 RenewalSpread = RenewalSpread - 0.0025
             End If
@@ -103,7 +103,7 @@ Public Class CClient
 
     Public ReadOnly Property gcstrReportName() As String
         Get
-            gcstrReportName = "OutputReports"
+            gcstrReportName = modClient.gcstrReportName
 
         End Get
     End Property

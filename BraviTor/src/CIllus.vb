@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports DrareTra.CDatabase
+Imports DrareTra.Database
 Imports BraviTor.CEvents
 Imports DrareTra
 Imports BraviTor.modIllus
