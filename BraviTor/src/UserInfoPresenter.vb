@@ -75,8 +75,6 @@ Public Class UserInfoPresenter
     ''' <remarks></remarks>
     Private Function SaveData() As Boolean
 
-        Dim dbLayer As New Database
-
         If Not ValidateControls() Then Return False
 
         DirtyState = False
@@ -353,12 +351,12 @@ ErrHand:
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub PopulateCombo()
-        Dim dtRates As DataTable
+        Dim dtStates As DataTable
         Dim dbLayer As New Database
 
         ' Lookup rows with Index 10 supply the ID and SN pairs for the state list.
-        dtRates = dbLayer.GetDataTable("SELECT tbl00Lookup.ID, tbl00Lookup.SN FROM tbl00Lookup WHERE (((tbl00Lookup.Index)=10));", DrareTra.Database.DBType.CaseDB)
-        view.LoadStateDDL(dtRates)
+        dtStates = dbLayer.GetDataTable("SELECT tbl00Lookup.ID, tbl00Lookup.SN FROM tbl00Lookup WHERE (((tbl00Lookup.Index)=10));", DrareTra.Database.DBType.CaseDB)
+        view.LoadStateDDL(dtStates)
 
     End Sub
 
